@@ -1,0 +1,15 @@
+Imports CifraSimetricaBiblioteca.Util.Numeros
+
+Namespace Criptografia.CifraSimetrica
+    Public Interface ICriptoFacade : Inherits IDisposable
+
+        Function CifraTexto(textoEnClaro As String) As String
+        Function DescifraTexto(textoCifrado As String) As String
+
+        Sub CifraFichero(sourceFile As IO.FileInfo, targetFile As IO.FileInfo)
+        Sub DescifraFichero(sourceFile As IO.FileInfo, targetFile As IO.FileInfo)
+
+        Event PorcentajeRealizado As EventHandler(Of PorcentajeRealizadoEventArgs)
+
+    End Interface
+End Namespace
