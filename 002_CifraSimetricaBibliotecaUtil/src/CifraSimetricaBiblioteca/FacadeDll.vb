@@ -89,14 +89,14 @@ Namespace Global.CifraSimetricaBiblioteca
             End Try
         End Function
 
-        Public Sub CifraFichero(sourceFile As IO.FileInfo, targetFile As IO.FileInfo) Implements ICriptoFacade.CifraFichero
+        Public Sub CifraFichero(sourceFile As System.IO.FileInfo, targetFile As System.IO.FileInfo) Implements ICriptoFacade.CifraFichero
             Try
                 _objClaseContenida.Codificar(sourceFile, targetFile, CryptoActionE.Cifra)
             Catch ex As Exception
                 Throw New CifraSimetricaException(ex.Message, ex)
             End Try
         End Sub
-        Public Sub DescifraFichero(sourceFile As IO.FileInfo, targetFile As IO.FileInfo) Implements ICriptoFacade.DescifraFichero
+        Public Sub DescifraFichero(sourceFile As System.IO.FileInfo, targetFile As System.IO.FileInfo) Implements ICriptoFacade.DescifraFichero
             Try
                 _objClaseContenida.Codificar(sourceFile, targetFile, CryptoActionE.Descifra)
             Catch ex As Exception

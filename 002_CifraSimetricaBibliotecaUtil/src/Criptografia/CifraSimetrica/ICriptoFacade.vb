@@ -6,8 +6,8 @@ Namespace Criptografia.CifraSimetrica
         Function CifraTexto(textoEnClaro As String) As String
         Function DescifraTexto(textoCifrado As String) As String
 
-        Sub CifraFichero(sourceFile As IO.FileInfo, targetFile As IO.FileInfo)
-        Sub DescifraFichero(sourceFile As IO.FileInfo, targetFile As IO.FileInfo)
+        Sub CifraFichero(sourceFile As System.IO.FileInfo, targetFile As System.IO.FileInfo)
+        Sub DescifraFichero(sourceFile As System.IO.FileInfo, targetFile As System.IO.FileInfo)
 
         Event PorcentajeRealizado As EventHandler(Of PorcentajeRealizadoEventArgs)
 

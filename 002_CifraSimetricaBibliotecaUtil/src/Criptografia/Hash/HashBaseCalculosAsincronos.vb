@@ -11,7 +11,7 @@ Namespace Criptografia.Hash
             MyBase.New(tipoValorHash)
         End Sub
 
-        Public Sub New(fs As IO.Stream, tipoValorHash As HashMetodosE)
+        Public Sub New(fs As System.IO.Stream, tipoValorHash As HashMetodosE)
             MyBase.New(fs, tipoValorHash)
         End Sub
 

@@ -38,6 +38,7 @@ Namespace Criptografia.Hash
             End Get
             Private Set(value As String)
                 Me._cadenaOriginal = value
+                Me.Stream = New System.IO.MemoryStream(ConvertBack(value))
             End Set
         End Property
 #End Region
@@ -54,7 +55,7 @@ Namespace Criptografia.Hash
         Public Overrides Function ToInforme() As String
             Dim resultado As String
 
-            Using sw As New IO.StringWriter(Globalization.CultureInfo.CurrentCulture)
+            Using sw As New System.IO.StringWriter(Globalization.CultureInfo.CurrentCulture)
                 sw.WriteLine(" ")
                 sw.WriteLine(" ----------------------------------- ")
                 sw.WriteLine(" Hash de una cadena ")

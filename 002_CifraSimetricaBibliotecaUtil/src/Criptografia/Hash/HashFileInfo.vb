@@ -9,7 +9,7 @@ Namespace Criptografia.Hash
         ''' <summary>
         ''' tiene el control de los posibles valores nulos mediante el metodo principal de control
         ''' </summary>
-        Public Sub New(fi As IO.FileInfo, tipoValorHash As HashMetodosE)
+        Public Sub New(fi As System.IO.FileInfo, tipoValorHash As HashMetodosE)
             MyBase.New(tipoValorHash)
 
             ControlParametroFileInfo(fi)
@@ -20,13 +20,13 @@ Namespace Criptografia.Hash
         ''' <summary>
         ''' Control de los resultados del bojeto <see cref="System.IO.FileInfo"/>
         ''' </summary>
-        Private Shared Sub ControlParametroFileInfo(fi As IO.FileInfo)
+        Private Shared Sub ControlParametroFileInfo(fi As System.IO.FileInfo)
             If fi Is Nothing Then
                 Throw New ArgumentNullException("fi",
                        "El objeto 'FileInfo' no puede tener un valor Nothing")
             End If
             If fi.Exists = False Then
-                Throw New IO.FileNotFoundException(
+                Throw New System.IO.FileNotFoundException(
                                        "El objeto 'FileInfo' no existe fisicamente en el disco",
                                        fi.FullName)
             End If
@@ -40,18 +40,18 @@ Namespace Criptografia.Hash
 
 #Region "         Propiedades "
 
-        Private _fi As IO.FileInfo = Nothing
-        Public Property ValorFileInfo As IO.FileInfo
+        Private _fi As System.IO.FileInfo = Nothing
+        Public Property ValorFileInfo As System.IO.FileInfo
             Get
 
                 Return _fi
 
             End Get
-            Private Set(value As IO.FileInfo)
+            Private Set(value As System.IO.FileInfo)
 
                 _fi = value
 
-                Dim fs As New IO.FileStream(value.FullName, IO.FileMode.Open, IO.FileAccess.Read)
+                Dim fs As New System.IO.FileStream(value.FullName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
                 ' carga via el constructor base el fileStream
                 Me.ValorFileStream = fs
@@ -68,7 +68,7 @@ Namespace Criptografia.Hash
         Public Overrides Function ToInforme() As String
             Dim resultado As String
 
-            Using sw As New IO.StringWriter(Globalization.CultureInfo.CurrentCulture)
+            Using sw As New System.IO.StringWriter(Globalization.CultureInfo.CurrentCulture)
                 sw.WriteLine(" ")
                 sw.WriteLine(" ----------------------------------- ")
                 sw.WriteLine(" Hash de un [FileInfo] ")

@@ -37,6 +37,7 @@ Namespace Criptografia.Hash
             End Get
             Protected Set(value As FileStream)
                 Me._fs = value
+                Me.Stream = value
             End Set
         End Property
 #End Region
