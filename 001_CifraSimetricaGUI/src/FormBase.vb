@@ -217,7 +217,7 @@ Public Class FormBase
     ''' Lanza la clase que gestiona el formulario de informar de un BUG o MEJORA
     ''' </summary>
     Private Shared Sub AccionDeMenuAyudaInformarDeUnBUGOMejora()
-        InformarDeUnBug.AccionDeMenuAyudaInformarDeUnBUGOMejora()
+        AcercaDE2010.InformarDeUnBugOMejora()
     End Sub
 #End Region
 

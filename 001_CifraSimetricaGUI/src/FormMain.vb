@@ -116,7 +116,7 @@ Public Class FormMain
     ''' Only forwards to the shared helper, so the report action has one place to change.
     ''' </summary>
     Private Shared Sub AccionDeMenuAyudaInformarDeUnBUGOMejora()
-        CifraSimetricaGUI.Util.Ayuda.InformarDeUnBug.AccionDeMenuAyudaInformarDeUnBUGOMejora()
+        CifraSimetricaGUI.Util.Ayuda.AcercaDE2010.InformarDeUnBugOMejora()
     End Sub
 
 

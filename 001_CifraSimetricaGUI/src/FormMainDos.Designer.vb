@@ -46,7 +46,7 @@ Partial Class FormMainDos
         '
         'UcKeysCadenaSimple1
         '
-        Me.UcKeysCadenaSimple1.AlgoritmoCifrado = CifraSimetricaBiblioteca.Util.Criptografia.CifraSimetrica.AlgoritmosCifradoSimetricoE.DoubleDES
+        Me.UcKeysCadenaSimple1.AlgoritmoCifrado = CifraSimetricaBiblioteca.Util.Criptografia.CifraSimetrica.AlgoritmosCifradoSimetricoE.TripleDES
         Me.UcKeysCadenaSimple1.BackColor = System.Drawing.SystemColors.Control
         Me.UcKeysCadenaSimple1.Key = ""
         Me.UcKeysCadenaSimple1.Location = New System.Drawing.Point(12, 48)

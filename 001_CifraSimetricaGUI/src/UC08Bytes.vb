@@ -81,7 +81,7 @@ Public Class UC08Bytes
 		Return Me.TextBoxResultado.Text
 	End Function
 
-	Private Sub UcUnByte01_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles UcUnByte01.Changed, UcUnByte02.Changed, UcUnByte03.Changed, UcUnByte04.Changed, UcUnByte05.Changed, UcUnByte06.Changed, UcUnByte07.Changed
+	Private Sub UcUnByte01_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles UcUnByte01.Changed, UcUnByte02.Changed, UcUnByte03.Changed, UcUnByte04.Changed, UcUnByte05.Changed, UcUnByte06.Changed, UcUnByte07.Changed, UcUnByte08.Changed
 		' While the flag is set, per-byte changes are ignored so that a bulk update raises Changed
 		' only once.
 		If _textBoxEntrarCaracteresPausarEventoChanged Then Exit Sub

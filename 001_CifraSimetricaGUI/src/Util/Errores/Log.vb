@@ -145,7 +145,7 @@ Public NotInheritable Class Log
 
         ' Rejects values with no file name to build the log name from. For example, "C:\Apps\" and
         ' ".exe" both give an empty name.
-        If String.IsNullOrEmpty(IO.Path.GetFileNameWithoutExtension(pValorApplicationExecutablePath)) Then
+        If String.IsNullOrEmpty(System.IO.Path.GetFileNameWithoutExtension(pValorApplicationExecutablePath)) Then
             'Según la linea 63 de buenas prácticas:
             '	Arrojar excepciones en lugar de mostrar mensajes de errores.
             '	Los mensajes de error generalmente no facilitan toda la información que dispone el
@@ -212,7 +212,7 @@ Public NotInheritable Class Log
                                                           ByVal pVersionProgramaEjecutable As String) As String
 
         ' This runs outside the Try, so a failure here is not sent to My.Application.Log.
-        Dim nombreProgramaEjecutableSinExtension As String = IO.Path.GetFileNameWithoutExtension(pValorApplicationExecutablePath)
+        Dim nombreProgramaEjecutableSinExtension As String = System.IO.Path.GetFileNameWithoutExtension(pValorApplicationExecutablePath)
 
         Try
             Dim _CarpetaBaseDeUsuario As String = String.Empty
