@@ -1,0 +1,18 @@
+Imports CifraSimetricaBiblioteca.Util.Criptografia.CifraSimetrica
+Imports CifraSimetricaGUI
+Imports Xunit
+
+Public Class GenerarClavesDialogTests
+
+    <Fact>
+    Public Sub LaEdicionDelOctavoByteLlegaAlResultado()
+        Using dialogo As New GenerarClavesDialog()
+            dialogo.ZMoverDatosToDialog(AlgoritmosCifradoSimetricoE.Aes, "000102030405060708090A0B0C0D0E0F101112131415161718191A1B1C1D1E1F", ETrabajoRealizar.GenerarClave)
+            Dim segundaColumna = ProgramaTests.Buscar(dialogo, "UC08Bytes2")
+            CType(ProgramaTests.Buscar(segundaColumna, "UcUnByte08"), UCUnByte).Value = &HAB
+
+            Assert.Equal("000102030405060708090A0B0C0D0EAB101112131415161718191A1B1C1D1E1F", dialogo.ZGetResultadoHexadecimal())
+        End Using
+    End Sub
+
+End Class
