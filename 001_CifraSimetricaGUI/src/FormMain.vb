@@ -126,6 +126,16 @@ Public Class FormMain
     Private Sub AcercaDeToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles AcercaDeToolStripMenuItem.Click
         AccionDeMenuAyudaAcercaDe()
     End Sub
+
+    ''' <summary>
+    ''' Demo > Primera: the AES window that takes a passphrase, modal like the other windows.
+    ''' </summary>
+    Private Sub PrimeraToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles PrimeraToolStripMenuItem.Click
+        Using f As New FormMainTres
+            f.ShowDialog()
+            f.Close()
+        End Using
+    End Sub
 #End Region
 
 #Region "Menu Herramientas"
@@ -180,7 +190,7 @@ Public Class FormMain
         Util.Variado.LanzarLink.DobleClick("http://es.wikipedia.org/wiki/Criptoan%C3%A1lisis")
     End Sub
 
-    Private Sub HashToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub HashToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles HashToolStripMenuItem.Click
         Util.Variado.LanzarLink.DobleClick("http://es.wikipedia.org/wiki/Hash")
     End Sub
     Private Sub FuncionHashToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles FuncionHashToolStripMenuItem.Click

@@ -197,8 +197,8 @@ Namespace Util.Errores
 
 
             ' Formatting changes the instance itself. Each trailing line break is cut from
-            ' _MensajeTexto, two characters per step, which matches Environment.NewLine only when
-            ' it is CR+LF. After one call the stored message no longer ends with a newline. The
+            ' _MensajeTexto, Environment.NewLine's own length per step. After one call the stored
+            ' message no longer ends with a newline. The
             ' output is Fecha | Usuario | Maquina | event number | event name | message, each
             ' quoted; with no message the result is an empty string.
             Using laCadena As New System.IO.StringWriter(CultureInfo.CurrentCulture)
@@ -207,10 +207,9 @@ Namespace Util.Errores
                 'y que no aparezcan careteres indeseados, para ello, es mejor refinar las cadenas de
                 'salida, normalmente termine con un retorno de linea.
                 While Mensaje.Length > 1 AndAlso Mensaje.EndsWith(System.Environment.NewLine, StringComparison.CurrentCulture)
-                    'Eliminamos 2 caracteres porque la cadena
-                    'hereda de la clase abstracta [Environment.NewLine]
-                    'que son dos caracteres.
-                    _MensajeTexto.Remove(_MensajeTexto.Length - 2, 2)
+                    'Eliminamos tantos caracteres como tiene [Environment.NewLine]
+                    '(dos en Windows, uno en Linux).
+                    _MensajeTexto.Remove(_MensajeTexto.Length - System.Environment.NewLine.Length, System.Environment.NewLine.Length)
                 End While
 
                 ' vuelvo a comprobar si la cadena de reparto tiene algo
@@ -305,10 +304,9 @@ Namespace Util.Errores
                 'y que no aparezcan careteres indeseados, para ello, es mejor refinar las cadenas de
                 'salida, normalmente termine con un retorno de linea.
                 While Mensaje.Length > 1 AndAlso Mensaje.EndsWith(System.Environment.NewLine, StringComparison.CurrentCulture)
-                    'Eliminamos 2 caracteres porque la cadena
-                    'hereda de la clase abstracta [Environment.NewLine]
-                    'que son dos caracteres.
-                    _MensajeTexto.Remove(_MensajeTexto.Length - 2, 2)
+                    'Eliminamos tantos caracteres como tiene [Environment.NewLine]
+                    '(dos en Windows, uno en Linux).
+                    _MensajeTexto.Remove(_MensajeTexto.Length - System.Environment.NewLine.Length, System.Environment.NewLine.Length)
                 End While
 
                 ' vuelvo a comprobar si la cadena de reparto tiene algo
@@ -360,10 +358,9 @@ Namespace Util.Errores
                 'y que no aparezcan careteres indeseados, para ello, es mejor refinar las cadenas de
                 'salida, normalmente termine con un retorno de linea.
                 While Mensaje.Length > 1 AndAlso Mensaje.EndsWith(System.Environment.NewLine, StringComparison.CurrentCulture)
-                    'Eliminamos 2 caracteres porque la cadena
-                    'hereda de la clase abstracta [Environment.NewLine]
-                    'que son dos caracteres.
-                    _MensajeTexto.Remove(_MensajeTexto.Length - 2, 2)
+                    'Eliminamos tantos caracteres como tiene [Environment.NewLine]
+                    '(dos en Windows, uno en Linux).
+                    _MensajeTexto.Remove(_MensajeTexto.Length - System.Environment.NewLine.Length, System.Environment.NewLine.Length)
                 End While
 
                 ' vuelvo a comprobar si la cadena de reparto tiene algo
@@ -419,10 +416,9 @@ Namespace Util.Errores
                 'y que no aparezcan careteres indeseados, para ello, es mejor refinar las cadenas de
                 'salida, normalmente termine con un retorno de linea.
                 While Mensaje.Length > 1 AndAlso Mensaje.EndsWith(System.Environment.NewLine, StringComparison.CurrentCulture)
-                    'Eliminamos 2 caracteres porque la cadena
-                    'hereda de la clase abstracta [Environment.NewLine]
-                    'que son dos caracteres.
-                    _MensajeTexto.Remove(_MensajeTexto.Length - 2, 2)
+                    'Eliminamos tantos caracteres como tiene [Environment.NewLine]
+                    '(dos en Windows, uno en Linux).
+                    _MensajeTexto.Remove(_MensajeTexto.Length - System.Environment.NewLine.Length, System.Environment.NewLine.Length)
                 End While
 
                 ' vuelvo a comprobar si la cadena de reparto tiene algo
