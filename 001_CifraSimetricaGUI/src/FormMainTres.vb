@@ -195,9 +195,10 @@ Public Class FormMainTres
         Using f As New FormMainDos
             Me.Visible = False
 
-            ' The key and algorithm are handed over only when a key exists.
+            ' The key and algorithm are handed over only when a key exists. The key box keeps no
+            ' text set before it is created, so the key goes over when FormMainDos loads.
             If Me.UcKeysSoloClave1.Key.Length > 0 Then
-                f.UcKeysCadenaSimple1.Key = Me.UcKeysSoloClave1.Key
+                AddHandler f.Load, Sub() f.UcKeysCadenaSimple1.Key = Me.UcKeysSoloClave1.Key
                 f.UcKeysCadenaSimple1.AlgoritmoCifrado = Me.UcKeysSoloClave1.AlgoritmoCifrado
 
             End If

@@ -47,6 +47,30 @@ Public Class PalabraSemillaTests
     End Sub
 
     <Fact>
+    Public Sub CambiarLlevaLaPalabraAFormMainDosYLaTrae()
+        Using tres As New FormMainTres()
+            tres.Show()
+            Dim claveTres = ProgramaTests.Buscar(ProgramaTests.Buscar(tres, "UcKeysSoloClave1"), "TextBoxKey")
+            claveTres.Text = PALABRA
+            Dim recibida As String = Nothing
+            Dim reloj As New Timer With {.Interval = 100}
+            AddHandler reloj.Tick, Sub()
+                                       Dim dos = Application.OpenForms.OfType(Of FormMainDos)().FirstOrDefault()
+                                       If dos Is Nothing Then Return
+                                       reloj.Stop()
+                                       recibida = ProgramaTests.Buscar(ProgramaTests.Buscar(dos, "UcKeysCadenaSimple1"), "TextBoxKey").Text
+                                       dos.Close()
+                                   End Sub
+            reloj.Start()
+            Marcar(tres, "RadioButtonCifraCambiar")
+
+            Assert.Equal(PALABRA, recibida)
+            Assert.Equal(PALABRA, claveTres.Text)
+            tres.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub UnMensajeQueAcabaEnSaltoDeLineaConservaSuUltimoCaracter()
         Dim mensaje As New UnMensaje()
         mensaje.WriteLine("Startup Internet disponible.: True")
