@@ -529,8 +529,10 @@ Public Class UCTextboxUnaLinea
                                        e As EventArgs) _
                                        Handles Me.EnabledChanged
         ' Catches changes made through the base property or by a parent. Assigning the same value
-        ' does not raise EnabledChanged again, so this does not loop.
-        Enabled = MyBase.Enabled
+        ' does not raise EnabledChanged again, so this does not loop. A parent's disabling is not
+        ' copied into this control's own value, or it would stay disabled once the parent is
+        ' enabled again (as after a modal dialog under Mono).
+        If Parent Is Nothing OrElse Parent.Enabled Then Enabled = MyBase.Enabled
     End Sub
 
 

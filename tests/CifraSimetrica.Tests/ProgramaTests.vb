@@ -101,6 +101,19 @@ Public Class ProgramaTests
     End Sub
 
     <Fact>
+    Public Sub LaCajaDeLaClaveSeHabilitaConSuVentana()
+        Dim portada = FormMainConClaves()
+        Try
+            Dim form = portada.FindForm()
+            form.Enabled = False
+            form.Enabled = True
+            Assert.True(Buscar(Buscar(portada, "UcKeysHexadecimal1"), "TextBoxKey").Enabled)
+        Finally
+            portada.FindForm().Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ClavesRechazadasSeMuestranEnElPanelInicial()
         Dim portada = FormMainConClaves()
         Try
