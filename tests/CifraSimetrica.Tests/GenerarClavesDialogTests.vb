@@ -1,3 +1,4 @@
+Imports CifraSimetricaBiblioteca.Util.Byte
 Imports CifraSimetricaBiblioteca.Util.Criptografia.CifraSimetrica
 Imports CifraSimetricaGUI
 Imports Xunit
@@ -12,6 +13,16 @@ Public Class GenerarClavesDialogTests
             CType(ProgramaTests.Buscar(segundaColumna, "UcUnByte08"), UCUnByte).Value = &HAB
 
             Assert.Equal("000102030405060708090A0B0C0D0EAB101112131415161718191A1B1C1D1E1F", dialogo.ZGetResultadoHexadecimal())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnIVAleatorioDeRijndaelCabeEnElDialogo()
+        Dim iv As String = UtilConversionBytes.MatrizBytesToCadenaConNumerosHexadecimales(CifraSimetricaClave.GenerateIV(AlgoritmosCifradoSimetricoE.Rijndael))
+        Using dialogo As New GenerarClavesDialog()
+            dialogo.ZMoverDatosToDialog(AlgoritmosCifradoSimetricoE.Rijndael, iv, ETrabajoRealizar.GenerarIV)
+
+            Assert.Equal(iv, dialogo.ZGetResultadoHexadecimal())
         End Using
     End Sub
 

@@ -202,6 +202,7 @@ Namespace Criptografia.CifraSimetrica
           retorno = encriptado.IV
         Case AlgoritmosCifradoSimetricoE.Rijndael
           Dim encriptado As New RijndaelManaged
+          encriptado.BlockSize = encriptado.LegalBlockSizes(0).MaxSize
           encriptado.GenerateIV()
           retorno = encriptado.IV
         Case AlgoritmosCifradoSimetricoE.Aes
