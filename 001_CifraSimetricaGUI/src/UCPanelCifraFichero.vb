@@ -105,8 +105,8 @@ Public Class UCPanelCifraFichero
 
     Private Sub AccionCifarFichero()
         AccionButtonTextoObservacionesBorrar()
-        ' True means a name was missing or an exception was caught, and the final status at the
-        ' end of this method depends on it.
+        ' True means a name was missing, an exception was caught or the check found a difference,
+        ' and the final status at the end of this method depends on it.
         Dim comprobanDatos As Boolean
 
         ' Both names are checked before stopping, so every missing name is reported at once.
@@ -148,7 +148,8 @@ Public Class UCPanelCifraFichero
                         Me.TextBoxComprobacion.Text = "El cifrado no es seguro; Hay problemas al descifrar"
                         Me.TextBoxComprobacion.BackColor = Drawing.Color.OrangeRed
                         Me.ErrorProvider1.SetError(Me.ButtonHacerOperacion, Me.TextBoxComprobacion.Text)
-                        Debugger.Break()
+                        comprobanDatos = True
+                        If Debugger.IsAttached Then Debugger.Break()
                     Else
                         Me.TextBoxComprobacion.Text = "Descifrado comprobado. OK"
                         Me.TextBoxComprobacion.BackColor = Drawing.Color.Honeydew
@@ -168,9 +169,9 @@ Public Class UCPanelCifraFichero
                 Using sw As New System.IO.StringWriter(System.Globalization.CultureInfo.CurrentCulture)
                     sw.WriteLine("Proceso de cifrado de un Fichero")
                     sw.WriteLine(" - Iniciado")
-                    sw.WriteLine(" - " & "Algoritmo de cifrado .......: " & Me.AlgoritmoCifrado.ToString)
-                    sw.WriteLine(" - " & "Clave de cifrado ...........: " & Me.Key)
-                    sw.WriteLine(" - " & "Vector de inicialización ...: " & Me.IV)
+                    sw.WriteLine(" - " & "Algoritmo de cifrado .......: " & _objClaves?.AlgoritmoDeCifrado.ToString)
+                    sw.WriteLine(" - " & "Clave de cifrado ...........: " & _objClaves?.Key)
+                    sw.WriteLine(" - " & "Vector de inicialización ...: " & _objClaves?.IV)
                     sw.WriteLine(" - " & "Nombre del Fichero claro ...: " & UcEscogeNombreFicheroClaro.Text)
                     sw.WriteLine(" - " & "Nombre del Fichero cifrado .: " & UcEscogeNombreFicheroCifrado.Text)
 

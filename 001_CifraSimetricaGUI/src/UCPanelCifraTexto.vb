@@ -134,7 +134,7 @@ Public Class UCPanelCifraTexto
             Dim objMenuArchivo As New MenuArchivo()
             objMenuArchivo.Accion_ArchivoGuardarComo(TextBoxTextoCifrado.Text)
         Catch ex As Exception
-            TextBoxTextoEnClaro.Text = ex.Message
+            TextBoxTextoCifrado.Text = ex.Message
             TextBoxComprobacion.Text = "Problemas al guardar el texto."
             ErrorProvider1.SetError(LabelTituloTextoCifrado, ex.Message)
         Finally
@@ -205,9 +205,9 @@ Public Class UCPanelCifraTexto
                 Using objSm As New IO.StringWriter(Globalization.CultureInfo.CurrentCulture)
                     objSm.WriteLine("Proceso de cifrado de un texto")
                     objSm.WriteLine(" - Iniciado")
-                    objSm.WriteLine(" - Algoritmo de cifrado .....: " & Me.AlgoritmoCifrado.ToString)
-                    objSm.WriteLine(" - Clave de cifrado .........: " & Me.Key)
-                    objSm.WriteLine(" - Vector de inicialización .: " & Me.IV)
+                    objSm.WriteLine(" - Algoritmo de cifrado .....: " & _objClaves?.AlgoritmoDeCifrado.ToString)
+                    objSm.WriteLine(" - Clave de cifrado .........: " & _objClaves?.Key)
+                    objSm.WriteLine(" - Vector de inicialización .: " & _objClaves?.IV)
                     objSm.WriteLine(ex.Message)
                     objSm.Flush()
                     Me.TextBoxTextoCifrado.Text = objSm.ToString

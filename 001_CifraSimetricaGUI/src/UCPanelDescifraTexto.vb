@@ -163,7 +163,7 @@ Public Class UCPanelDescifraTexto
             Dim objMenuArchivo As New MenuArchivo
             objMenuArchivo.Accion_ArchivoGuardarComo(Me.TextBoxTextoDescifrado.Text)
         Catch ex As Exception
-            Me.TextBoxTextoCifrado.Text = ex.Message
+            Me.TextBoxTextoDescifrado.Text = ex.Message
             Me.TextBoxComprobacion.Text = "Problemas al guardar el texto."
             Me.ErrorProvider1.SetError(Me.LabelTituloTextoDescifrado, ex.Message)
         Finally
@@ -182,7 +182,7 @@ Public Class UCPanelDescifraTexto
         ' The whole box is selected so Copy puts all of the decrypted text on the clipboard.
         Me.TextBoxTextoDescifrado.SelectAll()
         Me.TextBoxTextoDescifrado.Copy()
-        Me.TextBoxTextoDescifrado.SelectionStart = Me.TextBoxTextoCifrado.TextLength
+        Me.TextBoxTextoDescifrado.SelectionStart = Me.TextBoxTextoDescifrado.TextLength
         Me.TextBoxTextoDescifrado.Invalidate()
     End Sub
 

@@ -21,6 +21,21 @@ Public Class ProgramaTests
     End Sub
 
     ''' <summary>
+    ''' Answers the next "Save As" dialog (Mono's own) with the given path.
+    ''' </summary>
+    Private Shared Sub GuardarComoEn(ruta As String)
+        Dim reloj As New Timer With {.Interval = 100}
+        AddHandler reloj.Tick, Sub()
+                                   Dim dialogo = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().Name = "DialogForm")
+                                   If dialogo Is Nothing Then Return
+                                   reloj.Stop()
+                                   dialogo.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = ruta
+                                   dialogo.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+                               End Sub
+        reloj.Start()
+    End Sub
+
+    ''' <summary>
     ''' FormMain shown, with AES chosen and a random key and IV made in the key panel.
     ''' </summary>
     Private Shared Function FormMainConClaves() As Control
@@ -124,6 +139,46 @@ Public Class ProgramaTests
             Dim inicial = Buscar(portada, "UCPanelInicial")
             Assert.Same(inicial, Buscar(portada, "PanelSalida").Controls.Cast(Of Control)().Single())
             Assert.Contains("son iguales", Buscar(inicial, "TextBoxVerbose").Text)
+        Finally
+            portada.FindForm().Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CifrarSinClavesSeInformaEnElPanel()
+        Using form As New Form()
+            Dim cifra As New UCPanelCifraTexto()
+            form.Controls.Add(cifra)
+            form.Show()
+            Buscar(cifra, "TextBoxTextoEnClaro").Text = TEXTO
+            Pulsar(cifra, "ButtonHacerOperacion")
+            Assert.Contains("El valor del objeto claves es nothing", Buscar(cifra, "TextBoxTextoCifrado").Text)
+            Assert.Equal("ERROR - El proceso no se ha realizado", Buscar(cifra, "TextBoxComprobacion").Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnFalloAlGuardarNoBorraElTextoDeEntrada()
+        Dim portada = FormMainConClaves()
+        Try
+            Pulsar(portada, "ButtonCifraTexto")
+            Dim cifra = Buscar(portada, "UCPanelCifraTexto")
+            Buscar(cifra, "TextBoxTextoEnClaro").Text = TEXTO
+            Pulsar(cifra, "ButtonHacerOperacion")
+            Dim cifrado = Buscar(cifra, "TextBoxTextoCifrado").Text
+            GuardarComoEn("/proc/no_se_puede_escribir.txt")
+            Pulsar(cifra, "ButtonSave")
+            Assert.Equal("Problemas al guardar el texto.", Buscar(cifra, "TextBoxComprobacion").Text)
+            Assert.Equal(TEXTO, Buscar(cifra, "TextBoxTextoEnClaro").Text)
+
+            Pulsar(portada, "ButtonDescifraTexto")
+            Dim descifra = Buscar(portada, "UCPanelDescifraTexto")
+            Buscar(descifra, "TextBoxTextoCifrado").Text = cifrado
+            Pulsar(descifra, "ButtonHacerOperacion")
+            GuardarComoEn("/proc/no_se_puede_escribir.txt")
+            Pulsar(descifra, "ButtonSave")
+            Assert.Equal("Problemas al guardar el texto.", Buscar(descifra, "TextBoxComprobacion").Text)
+            Assert.Equal(cifrado, Buscar(descifra, "TextBoxTextoCifrado").Text)
         Finally
             portada.FindForm().Close()
         End Try
