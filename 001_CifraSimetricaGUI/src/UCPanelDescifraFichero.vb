@@ -211,7 +211,7 @@ Public Class UCPanelDescifraFichero
                 If posIniPalabraEncrypted > 0 Then
 
                     posFinPalabraEncypted = _
-                                stringFileName.IndexOf("__", posIniPalabraEncrypted + 1)
+                                stringFileName.IndexOf("__", posIniPalabraEncrypted + "__".Length)
 
                 End If
 
@@ -225,9 +225,8 @@ Public Class UCPanelDescifraFichero
                     palabraEncrypted = stringFileName.Substring(posIniPalabraEncrypted + "__".Length, _
                                         longDeReemplazar)
 
-                    ' Replace changes every occurrence of the extracted word in the name, not only
-                    ' the one between the underscores.
-                    stringFileName = stringFileName.Replace(palabraEncrypted, palabraReconocida)
+                    ' Only the word between the underscores is replaced, not its other occurrences.
+                    stringFileName = stringFileName.Substring(0, posIniPalabraEncrypted + "__".Length) & palabraReconocida & stringFileName.Substring(posFinPalabraEncypted)
 
                     If stringFileName.EndsWith("cifrada") Then
                         stringFileName = stringFileName.Replace("cifrada", palabraEncrypted)

@@ -184,4 +184,22 @@ Public Class ProgramaTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ElNombreDescifradoSeSugiereConVariosGuionesBajos()
+        Dim carpeta = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName()))
+        Dim portada = FormMainConClaves()
+        Try
+            Dim cifrado = Path.Combine(carpeta.FullName, "informe___txt__.cifrada")
+            File.WriteAllText(cifrado, TEXTO)
+            Pulsar(portada, "ButtonDescifraFichero")
+            Dim descifra = Buscar(portada, "UCPanelDescifraFichero")
+            Buscar(descifra, "UcEscogeNombreFicheroCifrado").Text = cifrado
+            Buscar(descifra, "UcEscogeNombreFicheroDescifrado").Focus()
+            Assert.Equal(Path.Combine(carpeta.FullName, "informe__descifrado__._txt"), Buscar(descifra, "UcEscogeNombreFicheroDescifrado").Text)
+        Finally
+            portada.FindForm().Close()
+            carpeta.Delete(True)
+        End Try
+    End Sub
+
 End Class
