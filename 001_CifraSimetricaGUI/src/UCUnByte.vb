@@ -56,10 +56,14 @@ Public Class UCUnByte
             If String.IsNullOrEmpty(TextBoxUnCaracter.Text) Then
                 NumericUpDownHexadecimal.Value = 0
             Else
-                ' Only the first character counts; a character code above 255 makes Convert.ToByte
-                ' throw OverflowException.
+                ' Only the first character counts. A character code above 255 does not fit in a
+                ' byte, so the byte keeps its value and the box shows that value again.
                 Caracter = Convert.ToChar(TextBoxUnCaracter.Text.Substring(0, 1))
-                NumericUpDownHexadecimal.Value = Convert.ToDecimal(Convert.ToByte(Caracter))
+                If AscW(Caracter) > 255 Then
+                    TextBoxUnCaracter.Text = If(NumericUpDownHexadecimal.Value = 0, String.Empty, Convert.ToChar(Convert.ToByte(NumericUpDownHexadecimal.Value)))
+                Else
+                    NumericUpDownHexadecimal.Value = Convert.ToDecimal(Convert.ToByte(Caracter))
+                End If
             End If
 
             Me.NumericUpDownHexadecimal.Value = Me.NumericUpDownHexadecimal.Value

@@ -26,4 +26,18 @@ Public Class GenerarClavesDialogTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub UnCaracterQueNoCabeEnUnByteNoDetieneLaColumna()
+        Using dialogo As New GenerarClavesDialog()
+            dialogo.ZMoverDatosToDialog(AlgoritmosCifradoSimetricoE.Aes, "000102030405060708090A0B0C0D0E0F101112131415161718191A1B1C1D1E1F", ETrabajoRealizar.GenerarClave)
+            Dim octavo = CType(ProgramaTests.Buscar(ProgramaTests.Buscar(dialogo, "UC08Bytes2"), "UcUnByte08"), UCUnByte)
+            Dim caracter = ProgramaTests.Buscar(octavo, "TextBoxUnCaracter")
+            caracter.Text = "€"
+            Assert.Equal(&HF, octavo.Value)
+            caracter.Text = "A"
+
+            Assert.Equal("000102030405060708090A0B0C0D0E41101112131415161718191A1B1C1D1E1F", dialogo.ZGetResultadoHexadecimal())
+        End Using
+    End Sub
+
 End Class
