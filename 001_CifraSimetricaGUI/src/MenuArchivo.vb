@@ -62,7 +62,7 @@ Friend Class MenuArchivo
         Dim respuesta As DialogResult = DialogResult.None
         Try
             respuesta = Accion_PreguntarSiGuardoUltimasModificaciones()
-            If respuesta = DialogResult.OK Then
+            If respuesta = DialogResult.Yes Then
                 Accion_ArchivoGuardar()
             End If
         Catch ex As Exception
@@ -91,9 +91,9 @@ Friend Class MenuArchivo
             respuesta = Accion_GuardarUltimasModificaciones()
             Select Case respuesta
                 Case DialogResult.Yes
-                    ' The text is cleared and the flag reset once the save call returns without
-                    ' throwing.
-                    Accion_ArchivoGuardar(unTextBox) : unTextBox.Clear() : _PendienteGrabacion = False
+                    ' The save already ran on Yes. Without a file name Save As was cancelled and
+                    ' nothing was written, so the text and the flag stay.
+                    If Not String.IsNullOrEmpty(NombreCompletoFichero) Then unTextBox.Clear() : _PendienteGrabacion = False
                 Case DialogResult.No
                     unTextBox.Clear() : _PendienteGrabacion = False
                 ' Cancel leaves both the text and the pending flag as they were.
@@ -132,18 +132,19 @@ Friend Class MenuArchivo
     End Sub
 
     Public Function Accion_ArchivoAbrir() As String
+        Dim openFileDialog1 As OpenFileDialog = Nothing
         Try
             If _PendienteGrabacion Then
                 ' guardo lo que tenga pendiente
                 Dim respuesta As DialogResult = DialogResult.None
                 respuesta = Accion_GuardarUltimasModificaciones()
-                ' The flag is cleared whatever the user answered, including Cancel, before the
-                ' open dialog appears.
+                ' Cancel keeps the pending changes and opens nothing.
+                If respuesta = DialogResult.Cancel Then Return String.Empty
                 _PendienteGrabacion = False
             End If
 
             Dim myStream As Stream = Nothing
-            Dim openFileDialog1 As OpenFileDialog = New OpenFileDialog()
+            openFileDialog1 = New OpenFileDialog()
 
             openFileDialog1.Title = "Abrir un Fichero de texto"
             If Not String.IsNullOrEmpty(NombreCompletoFichero) Then
@@ -160,7 +161,6 @@ Friend Class MenuArchivo
             openFileDialog1.ValidateNames = True
 
             If openFileDialog1.ShowDialog() = DialogResult.OK Then
-                NombreCompletoFichero = openFileDialog1.FileName
 
                 Try
                     myStream = openFileDialog1.OpenFile()
@@ -168,13 +168,15 @@ Friend Class MenuArchivo
                     If (myStream IsNot Nothing) Then
                         Using sr As StreamReader = New StreamReader(myStream)
                             DocumentoAGuardar = sr.ReadToEnd()
+                            NombreCompletoFichero = openFileDialog1.FileName
                             _PendienteGrabacion = False
                             sr.Close()
                         End Using
+                        Return DocumentoAGuardar
                     End If
                 Catch ex As Exception
-                    ' Read errors are shown here and not rethrown, so the caller receives the
-                    ' earlier document.
+                    ' Read errors are shown here and not rethrown; the file name stays as it was
+                    ' and nothing is returned.
                     MessageBox.Show("No puedo leer el fichero. Original error: " + ex.Message, "Error",
                                     MessageBoxButtons.OK, MessageBoxIcon.Error,
                                     MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly,
@@ -187,10 +189,12 @@ Friend Class MenuArchivo
             End If
         Catch ex As Exception
             Throw
+        Finally
+            If openFileDialog1 IsNot Nothing Then openFileDialog1.Dispose()
         End Try
-        ' When the dialog is cancelled or the read fails, this still returns the DocumentoAGuardar
-        ' held before, not an empty string.
-        Return DocumentoAGuardar
+        ' When the dialog is cancelled or the read fails nothing was read, and an empty string
+        ' leaves the caller's text as it is.
+        Return String.Empty
     End Function
 
     ''' <summary>
@@ -340,7 +344,7 @@ Friend Class MenuArchivo
             My.Application.Log.WriteException(ex)
             Throw
         Finally
-            If saveFileDialog1 IsNot Nothing Then saveFileDialog1 = Nothing
+            If saveFileDialog1 IsNot Nothing Then saveFileDialog1.Dispose()
         End Try
     End Sub
 

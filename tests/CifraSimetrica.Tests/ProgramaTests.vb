@@ -21,19 +21,27 @@ Public Class ProgramaTests
     End Sub
 
     ''' <summary>
-    ''' Answers the next "Save As" dialog (Mono's own) with the given path.
+    ''' Answers the dialogs that open next (Mono's own), in turn: a button's text, or a path for a
+    ''' file dialog's name box and its Save button. Once these run out, every dialog is cancelled.
     ''' </summary>
-    Private Shared Sub GuardarComoEn(ruta As String)
+    Friend Shared Function Responder(ParamArray respuestas As String()) As Timer
+        Dim pendientes As New Queue(Of String)(respuestas)
+        Dim respondido As Form = Nothing
         Dim reloj As New Timer With {.Interval = 100}
         AddHandler reloj.Tick, Sub()
-                                   Dim dialogo = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().Name = "DialogForm")
-                                   If dialogo Is Nothing Then Return
-                                   reloj.Stop()
-                                   dialogo.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = ruta
-                                   dialogo.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+                                   Dim dialogo = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.GetType().Name = "DialogForm" OrElse f.GetType().Name = "MessageBoxForm")
+                                   If dialogo Is Nothing OrElse dialogo Is respondido Then Return
+                                   respondido = dialogo
+                                   Dim respuesta = If(pendientes.Count > 0, pendientes.Dequeue(), "Cancel")
+                                   If respuesta.StartsWith("/") Then
+                                       dialogo.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = respuesta
+                                       respuesta = "Save"
+                                   End If
+                                   dialogo.Controls.OfType(Of Button)().First(Function(b) b.Text = respuesta).PerformClick()
                                End Sub
         reloj.Start()
-    End Sub
+        Return reloj
+    End Function
 
     ''' <summary>
     ''' FormMain shown, with AES chosen and a random key and IV made in the key panel.
@@ -166,8 +174,9 @@ Public Class ProgramaTests
             Buscar(cifra, "TextBoxTextoEnClaro").Text = TEXTO
             Pulsar(cifra, "ButtonHacerOperacion")
             Dim cifrado = Buscar(cifra, "TextBoxTextoCifrado").Text
-            GuardarComoEn("/proc/no_se_puede_escribir.txt")
-            Pulsar(cifra, "ButtonSave")
+            Using Responder("/proc/no_se_puede_escribir.txt")
+                Pulsar(cifra, "ButtonSave")
+            End Using
             Assert.Equal("Problemas al guardar el texto.", Buscar(cifra, "TextBoxComprobacion").Text)
             Assert.Equal(TEXTO, Buscar(cifra, "TextBoxTextoEnClaro").Text)
 
@@ -175,8 +184,9 @@ Public Class ProgramaTests
             Dim descifra = Buscar(portada, "UCPanelDescifraTexto")
             Buscar(descifra, "TextBoxTextoCifrado").Text = cifrado
             Pulsar(descifra, "ButtonHacerOperacion")
-            GuardarComoEn("/proc/no_se_puede_escribir.txt")
-            Pulsar(descifra, "ButtonSave")
+            Using Responder("/proc/no_se_puede_escribir.txt")
+                Pulsar(descifra, "ButtonSave")
+            End Using
             Assert.Equal("Problemas al guardar el texto.", Buscar(descifra, "TextBoxComprobacion").Text)
             Assert.Equal(cifrado, Buscar(descifra, "TextBoxTextoCifrado").Text)
         Finally
@@ -199,6 +209,30 @@ Public Class ProgramaTests
         Finally
             portada.FindForm().Close()
             carpeta.Delete(True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LosCambiosPendientesSeGuardanAntesDeDescartarse()
+        Dim fichero = Path.GetTempFileName()
+        Try
+            Dim menu As New MenuArchivo With {.NombreCompletoFichero = fichero, .DocumentoAGuardar = TEXTO, .PendienteGrabacion = True}
+            Using Responder("Cancel")
+                Assert.Equal(String.Empty, menu.Accion_ArchivoAbrir())
+            End Using
+            Assert.True(menu.PendienteGrabacion)
+            Using Responder("Yes", "Cancel")
+                Assert.Equal(String.Empty, menu.Accion_ArchivoAbrir())
+            End Using
+            Assert.Equal(TEXTO, File.ReadAllText(fichero))
+
+            Dim sinNombre As New MenuArchivo With {.PendienteGrabacion = True}
+            Using caja As New TextBox With {.Text = TEXTO}, respuestas = Responder("Yes", "Cancel")
+                sinNombre.Accion_ArchivoNuevo(caja)
+                Assert.Equal(TEXTO, caja.Text)
+            End Using
+        Finally
+            File.Delete(fichero)
         End Try
     End Sub
 
