@@ -42,14 +42,14 @@ Public Class UC08Bytes
 				End If
 			Next
 
-			' The parity test counts the raw length, whitespace included; an odd length leaves
-			' every byte unchanged.
-			If (cadenaHexadecimal.Length Mod 2 = 0) Then
+			' The parity test counts the digits without whitespace; an odd count leaves every byte
+			' unchanged.
+			If (stringBuilderCadenaHexadecimal.Length Mod 2 = 0) Then
 
 				Dim cadenaRelleno As String
 				' The fixed suffix keeps the string at least 16 characters long, so Substring(0,
 				' 16) cannot run short; characters past the 16th are ignored.
-				cadenaRelleno = stringBuilderCadenaHexadecimal.ToString() + "26 2F 3D 29 28 7C 40 23"
+				cadenaRelleno = stringBuilderCadenaHexadecimal.ToString() + "262F3D29287C4023"
 				cadenaRelleno = cadenaRelleno.Substring(0, 16)
 
 				Dim indiceDesde As Integer = 0
@@ -108,6 +108,8 @@ Public Class UC08Bytes
 			indice = 0
 			Dim letraActual As Char
 			For Each letraActual In cadenaCaracteres
+				' There are eight bytes, so characters past the eighth are ignored.
+				If indice > Me.matrizControles.GetUpperBound(0) Then Exit For
 				Me.matrizControles(indice).ValueComoCaracter = letraActual
 				indice = indice + 1
 			Next
@@ -135,8 +137,8 @@ Public Class UC08Bytes
 
 			indice = 0
 			' Reads two characters per byte at even offsets, e.g. "4142" fills byte 0 with "41"
-			' and byte 1 with "42".
-			For indiceLetras = 0 To cadenaHexadecimal.Length - 1 Step 2
+			' and byte 1 with "42". Only whole pairs within the first sixteen characters are read.
+			For indiceLetras = 0 To Math.Min(cadenaHexadecimal.Length, 16) - 2 Step 2
 				letraHexadecimalActual1 = CChar(cadenaHexadecimal.Substring(indiceLetras, 1))
 				letraHexadecimalActual2 = CChar(cadenaHexadecimal.Substring(indiceLetras + 1, 1))
 				Me.matrizControles(indice).ValueComoHexadecimal = CStr(letraHexadecimalActual1) + CStr(letraHexadecimalActual2)
@@ -161,6 +163,8 @@ Public Class UC08Bytes
 		For indice = 0 To 7
 			Me.matrizControles(indice).Value = 0
 		Next
+
+		Me.ControlBytesToCadenaHexadecimal()
 
 		_textBoxEntrarCaracteresPausarEventoChanged = False
 		RaiseEvent Changed(Me, New EventArgs)

@@ -40,4 +40,24 @@ Public Class GenerarClavesDialogTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SinClavePreviaUnByteEditadoDaLaClaveEntera()
+        Using dialogo As New GenerarClavesDialog()
+            dialogo.ZMoverDatosToDialog(AlgoritmosCifradoSimetricoE.Aes, String.Empty, ETrabajoRealizar.GenerarClave)
+            CType(ProgramaTests.Buscar(ProgramaTests.Buscar(dialogo, "UC08Bytes1"), "UcUnByte01"), UCUnByte).Value = &HAB
+
+            Assert.Equal("AB" & New String("0"c, 62), dialogo.ZGetResultadoHexadecimal())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnaColumnaTomaSoloOchoBytes()
+        Using columna As New UC08Bytes()
+            columna.SetCaracteresNormales("ABCDEFGHIJ")
+            Assert.Equal("4142434445464748", columna.ControlBytesToCadenaHexadecimal())
+            columna.SetCaracteresHexadecimales("0102030405060708FF")
+            Assert.Equal("0102030405060708", columna.ControlBytesToCadenaHexadecimal())
+        End Using
+    End Sub
+
 End Class
