@@ -323,6 +323,9 @@ Public NotInheritable Class Log
                     ' and delete below run without other threads of this application domain
                     ' touching the file.
                     _RW1.UpgradeToWriterLock(System.Threading.Timeout.Infinite)
+                    ' Another thread may have rotated the log while this one waited for the writer
+                    ' lock; then there is nothing left to rotate.
+                    If Not System.IO.File.Exists(nombreFicheroLog) Then Exit Sub
                     'Compruebo si existe el directorio
                     If Not System.IO.Directory.Exists(
                         System.IO.Path.GetDirectoryName(nombreFicheroLog)) Then
@@ -346,9 +349,9 @@ Public NotInheritable Class Log
                         txtMsg.WriteLine(";Mantenimiento automático del fichero")
                         txtMsg.WriteLine("; * Con fecha " & Date.Now.ToUniversalTime.ToString(CultureInfo.CurrentCulture))
                         txtMsg.WriteLine("; * Se ha borrado del fichero LOG porque: ")
-                        ' When both limits are exceeded, only the size reason is written to the
+                        ' When both limits are reached, only the size reason is written to the
                         ' header.
-                        If tamañoFichero > tamañoMaximo Then
+                        If tamañoFichero >= tamañoMaximo Then
                             txtMsg.WriteLine(";Se ha superado el tamaño máximo del fichero")
                             txtMsg.WriteLine("; * El tamaño máximo permitido es de [" & 200 & "] Kb")
                         Else
