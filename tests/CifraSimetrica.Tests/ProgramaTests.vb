@@ -236,4 +236,13 @@ Public Class ProgramaTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ElComboDeUnaEnumeracionListaSusConstantes()
+        Using combo As New ComboBox(), ayudante As New Util.Enumeraciones.UtilEnumHelperComboBox(Of ETrabajoRealizar)(combo)
+            Assert.Equal({"GenerarClave", "GenerarIV"}, combo.Items.Cast(Of String)())
+            ayudante.SetValor(ETrabajoRealizar.GenerarIV)
+            Assert.Equal(ETrabajoRealizar.GenerarIV, ayudante.GetValor())
+        End Using
+    End Sub
+
 End Class

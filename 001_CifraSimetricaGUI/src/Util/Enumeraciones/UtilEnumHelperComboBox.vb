@@ -95,8 +95,9 @@ Namespace Util.Enumeraciones
                 ' Only the explicit path suppresses finalization.
                 If bFlag Then
                     GC.SuppressFinalize(Me)
+                    ' Only here: on the finalizer thread this would wait for itself.
+                    GC.WaitForPendingFinalizers()
                 End If
-                GC.WaitForPendingFinalizers()
                 Me.OnDisposed()
             End If
         End Sub
@@ -229,10 +230,10 @@ Namespace Util.Enumeraciones
             Try
                 ' Clearing first keeps repeated loads from duplicating the entries.
                 UnControlCombo.Items.Clear()
-                ' The items are the description texts of AlgoritmosCifradoSimetricoE, in the order
+                ' The items are the description texts of T, in the order
                 ' GetDescriptionAttributes returns them. SetValor turns a match at position i
                 ' straight into SelectedIndex i, so that order must be the combo order.
-                UnControlCombo.Items.AddRange(UtilEnumHelper.GetDescriptionAttributes(Of AlgoritmosCifradoSimetricoE)())
+                UnControlCombo.Items.AddRange(UtilEnumHelper.GetDescriptionAttributes(Of T)())
                 ' Setting index 0 raises SelectedIndexChanged. It throws
                 ' ArgumentOutOfRangeException if no items were added.
                 UnControlCombo.SelectedIndex = 0
