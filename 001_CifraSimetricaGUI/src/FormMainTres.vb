@@ -195,10 +195,9 @@ Public Class FormMainTres
         Using f As New FormMainDos
             Me.Visible = False
 
-            ' The key and algorithm are handed over only when a key exists. The key box keeps no
-            ' text set before it is created, so the key goes over when FormMainDos loads.
+            ' The key and algorithm are handed over only when a key exists.
             If Me.UcKeysSoloClave1.Key.Length > 0 Then
-                AddHandler f.Load, Sub() f.UcKeysCadenaSimple1.Key = Me.UcKeysSoloClave1.Key
+                f.UcKeysCadenaSimple1.Key = Me.UcKeysSoloClave1.Key
                 f.UcKeysCadenaSimple1.AlgoritmoCifrado = Me.UcKeysSoloClave1.AlgoritmoCifrado
 
             End If

@@ -236,11 +236,8 @@ Friend Class UCTextBoxControlBasico
             ' Invoke blocks the calling thread until the UI thread has applied the text.
             Me.Invoke(d, New Object() {cadena})
         Else
-            'comprobacion que el control está creado
-            ' porque no está completamente inicializado
-            If Me.Created Then
-                MyBase.Text = cadena
-            End If
+            ' Text set before the control is created is kept too, and shown once it is created.
+            MyBase.Text = cadena
         End If
     End Sub
 
@@ -254,8 +251,13 @@ Friend Class UCTextBoxControlBasico
             Return MyBase.Text
         End Get
         Set(ByVal cadena As String)
-            ' Equal text is skipped. ScrollToCaret and Invalidate run on the calling thread after
-            ' the set returns.
+            ' From another thread the whole set runs on the control's thread, because the
+            ' comparison, ScrollToCaret and Invalidate touch the control too.
+            If Me.InvokeRequired Then
+                Me.Invoke(New SetTextCallback(Sub(texto) Me.Text = texto), cadena)
+                Exit Property
+            End If
+            ' Equal text is skipped.
             If MyBase.Text <> cadena Then
                 SetTextAsincrono(cadena)
 
@@ -275,8 +277,7 @@ Friend Class UCTextBoxControlBasico
     ''' <PermissionSet><IPermission class="System.Security.Permissions.FileIOPermission" version="1" Read="*AllFiles*" PathDiscovery="*AllFiles*" /></PermissionSet>
     Public Property Ztext() As String
         Get
-            ' This goes through the shadowed Text, so it follows the same Created and Invoke
-            ' rules.
+            ' This goes through the shadowed Text, so it follows the same Invoke rule.
             Return Me.Text
         End Get
         Set(ByVal cadena As String)
@@ -434,7 +435,7 @@ Friend Class UCTextBoxControlBasico
     ''' </summary>
     Private Sub TextBoxDatos_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragDrop
         ' tb is typed as TextBox, so assignments to tb.Text use the base property directly and
-        ' skip the Created and Invoke rules of the shadowed Text.
+        ' skip the Invoke rule of the shadowed Text.
         Dim tb As TextBox = CType(sender, TextBox)
         Dim recibido As Boolean
 

@@ -245,4 +245,31 @@ Public Class ProgramaTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub UnTextoPuestoDesdeOtroHiloSeEscribeEnElHiloDelControl()
+        Dim comprobar = Control.CheckForIllegalCrossThreadCalls
+        Control.CheckForIllegalCrossThreadCalls = True
+        Using form As New Form()
+            Dim caja As New UCTextBoxControlBasico()
+            form.Controls.Add(caja)
+            form.Show()
+            Dim fallo As Exception = Nothing
+            Dim hilo As New Threading.Thread(Sub()
+                                                  Try
+                                                      caja.Text = TEXTO
+                                                  Catch ex As Exception
+                                                      fallo = ex
+                                                  End Try
+                                              End Sub)
+            hilo.Start()
+            While hilo.IsAlive
+                Application.DoEvents()
+            End While
+            Control.CheckForIllegalCrossThreadCalls = comprobar
+
+            Assert.Null(fallo)
+            Assert.Equal(TEXTO, caja.Text)
+        End Using
+    End Sub
+
 End Class
