@@ -33,15 +33,14 @@ Friend Class UtilDirectoryInfoPropiedades
     ''' </summary>
     ''' <param name="objFileSystemInfo">Cualquier tipo FILE o DIRECTORIO</param>  
     Public Sub New(objFileSystemInfo As FileSystemInfo)
-        ' Any failure during the scan is also swallowed, so the object can be left half built: a
-        ' queue cut short, the root not yet queued, or the file queue still Nothing.
+        ' Any failure during the scan reaches the caller, so no half-built object is returned.
         Try
             ' An implicit narrowing conversion: a FileInfo or other non-directory makes it throw
-            ' InvalidCastException, which the empty Catch swallows, leaving the directory and both
-            ' queues as Nothing.
+            ' InvalidCastException.
             Dim DirectoryObjetivo As DirectoryInfo = objFileSystemInfo
             AuxiliarConstructores(DirectoryObjetivo)
         Catch ex As Exception
+            Throw
         End Try
     End Sub
     ''' <summary>
@@ -267,14 +266,14 @@ Friend Class UtilDirectoryInfoPropiedades
             ' 5,242,880 bytes / 1,048,576 gives 5 Mb. The "N" format then pads it to the culture's
             ' default decimal places.
             escritor.WriteLine($"Tamaño ...: {Round(longTotal / (1024 * 1024), 2).ToString("N", regionInfo)} Mb  [{longTotal.ToString("N0", regionInfo)} Bytes] ") 'tamañoTotal
-            escritor.WriteLine($"Contiene .: {FicherosCount.ToString("N0", regionInfo)} Archivos y  {DirectoriosCount.ToString("N0", regionInfo)} Carpetas ") 'num Archivos   num Carpetas
+            escritor.WriteLine($"Contiene .: {FicherosCount.ToString("N0", regionInfo)} Archivos y  {(DirectoriosCount - 1).ToString("N0", regionInfo)} Carpetas ") 'num Archivos   num Carpetas (sin la examinada)
             escritor.WriteLine(" ---Fechas interesantes ---- ")
 
-            ' The "u" pattern appends a Z but does not convert the value, so these are local
-            ' times.
-            escritor.WriteLine("Creación:        {0,20}  ", (_directorioExaminado.CreationTime).ToString("u", regionInfo))
-            escritor.WriteLine("Último acceso:   {0,20}  ", (_directorioExaminado.LastAccessTime).ToString("u", regionInfo))
-            escritor.WriteLine("Última escritura {0,20}  ", (_directorioExaminado.LastWriteTime).ToString("u", regionInfo))
+            ' The "u" pattern appends a Z but does not convert the value, so the times are taken in
+            ' UTC.
+            escritor.WriteLine("Creación:        {0,20}  ", (_directorioExaminado.CreationTimeUtc).ToString("u", regionInfo))
+            escritor.WriteLine("Último acceso:   {0,20}  ", (_directorioExaminado.LastAccessTimeUtc).ToString("u", regionInfo))
+            escritor.WriteLine("Última escritura {0,20}  ", (_directorioExaminado.LastWriteTimeUtc).ToString("u", regionInfo))
             escritor.Flush()
             Return escritor.ToString
         End Using

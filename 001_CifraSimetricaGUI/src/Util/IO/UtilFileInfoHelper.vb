@@ -225,9 +225,9 @@ Friend Class UtilFileInfoHelper
                 sw.WriteLine(" ---Fechas interesantes ---- ")
                 ' The "u" pattern always gives 20 characters, so the {0,20} width keeps the three
                 ' date lines aligned.
-                sw.WriteLine("Creación:        {0,20}  ", objFileInfo.CreationTime.ToString("u", cultureInfoCurrentCulture))
-                sw.WriteLine("Último acceso:   {0,20}  ", objFileInfo.LastAccessTime.ToString("u", cultureInfoCurrentCulture))
-                sw.WriteLine("Última escritura {0,20}  ", objFileInfo.LastWriteTime.ToString("u", cultureInfoCurrentCulture))
+                sw.WriteLine("Creación:        {0,20}  ", objFileInfo.CreationTimeUtc.ToString("u", cultureInfoCurrentCulture))
+                sw.WriteLine("Último acceso:   {0,20}  ", objFileInfo.LastAccessTimeUtc.ToString("u", cultureInfoCurrentCulture))
+                sw.WriteLine("Última escritura {0,20}  ", objFileInfo.LastWriteTimeUtc.ToString("u", cultureInfoCurrentCulture))
             End If ' Nothing
 
             sw.Flush()
