@@ -45,12 +45,13 @@ Public Class FormBase
 
         Try
 
-            ' When the window is minimized or maximized, its Left and Top do not describe its
-            ' normal placement, so RestoreBounds is used. Width and Height are then left
-            ' untouched, keeping the last normal size.
+            ' When the window is minimized or maximized, its bounds do not describe its normal
+            ' placement and size, so RestoreBounds is used.
             If Me.WindowState <> FormWindowState.Normal Then
                 My.Settings.FormBase_Left = Me.RestoreBounds.Left
                 My.Settings.FormBase_Top = Me.RestoreBounds.Top
+                My.Settings.FormBase_Width = Me.RestoreBounds.Width
+                My.Settings.FormBase_Height = Me.RestoreBounds.Height
             Else
                 My.Settings.FormBase_Left = Me.Left
                 My.Settings.FormBase_Top = Me.Top

@@ -20,13 +20,14 @@ Public Class FormMainTres
     Private Sub RadioButtonDondeTexto_CheckedChanged(ByVal sender As System.Object, _
                                                      ByVal e As System.EventArgs) _
                                                      Handles RadioButtonDondeTexto.CheckedChanged
-        EligePanel()
+        ' With no operation chosen there is no panel to change, and EligePanel would clear the key.
+        If Not Me.RadioButtonOperacionNinguna.Checked Then EligePanel()
     End Sub
 
     Private Sub RadioButtonDondeFicheros_CheckedChanged(ByVal sender As System.Object, _
                                                         ByVal e As System.EventArgs) _
                                                         Handles RadioButtonDondeFicheros.CheckedChanged
-        EligePanel()
+        If Not Me.RadioButtonOperacionNinguna.Checked Then EligePanel()
     End Sub
 
     ''' <summary>
