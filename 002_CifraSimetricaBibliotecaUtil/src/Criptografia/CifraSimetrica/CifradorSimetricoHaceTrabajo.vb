@@ -131,6 +131,8 @@ Namespace Criptografia.CifraSimetrica
                         Case Else
                             Throw New System.ComponentModel.InvalidEnumArgumentException("¡¡¡ OJITO !!!Este error (normalmente) se produce porque se a modificado la enumeración y no se ha  modificado los valores en la función que la utiliza", ActionCifrado, ActionCifrado.GetType)
                     End Select
+                    ' The transform holds its own copy of the key, so the provider can go now.
+                    objProviderCripto.Dispose()
                     'Aqui es donde realmente se realmente toda la lógica para el cifrado
                     'y el descifrado.
                     '----------------------------------------------------------------------------
@@ -242,13 +244,14 @@ Namespace Criptografia.CifraSimetrica
                             Case Else
                                 Throw New System.ComponentModel.InvalidEnumArgumentException("¡¡¡ OJITO !!!Este error (normalmente) se produce porque se a modificado la enumeración y no se ha  modificado los valores en la función que la utiliza", ActionCifrado, ActionCifrado.GetType)
                         End Select
+                        objProviderCripto.Dispose()
 
                         Using cryptoStream = New CryptoStream(fileOutput, transformacion, CryptoStreamMode.Write)
                             While bytesRealizados < bytesFichero
                                 chunkBytesos = fileInput.Read(bytebuffer, 0, 4096)
                                 cryptoStream.Write(bytebuffer, 0, chunkBytesos)
                                 'bytesRealizados es como estoy
-                                bytesRealizados = System.Convert.ToInt32(bytesRealizados + chunkBytesos)
+                                bytesRealizados += chunkBytesos
                                 'Para Contardor en consola
                                 Console.WriteLine("Processed {0} bytes, {1} bytes total", chunkBytesos, bytesRealizados)
 
