@@ -15,6 +15,7 @@ Public Class BibliotecaTests
     <InlineData(AlgoritmosCifradoSimetricoE.TripleDES, "19555657585957592E2F303132333435", "2C55565758595759")>
     <InlineData(AlgoritmosCifradoSimetricoE.RC2, "19555657585957592E2F303132333435", "2C55565758595759")>
     <InlineData(AlgoritmosCifradoSimetricoE.Rijndael, "000102030405060708090A0B0C0D0E0F101112131415161718191A1B1C1D1E1F", "F0E0D0C0B0A090807060504030201000F0E0D0C0B0A090807060504030201000")>
+    <InlineData(AlgoritmosCifradoSimetricoE.Aes, "00 01 02 03 04 05 06 07 08 09 0A 0B 0C 0D 0E 0F 10 11 12 13 14 15 16 17 18 19 1A 1B 1C 1D 1E 1F", "F0 E0 D0 C0 B0 A0 90 80 70 60 50 40 30 20 10 00")>
     Public Sub CifraYDescifraUnTextoConClavesHexadecimales(algoritmo As AlgoritmosCifradoSimetricoE, key As String, iv As String)
         Using facade As New FacadeDll(algoritmo, key, iv)
             Dim cifrado = facade.CifraTexto(TEXTO)
@@ -81,6 +82,7 @@ Public Class BibliotecaTests
     <Theory>
     <InlineData("00010203040506070809QQ0B0C0D0E0F", "F0E0D0C0B0A090807060504030201000")>
     <InlineData("0001020304", "F0E0D0C0B0A090807060504030201000")>
+    <InlineData("00 01 02 03 04 05 06 07 08 09 0A 0B", "F0E0D0C0B0A090807060504030201000")>
     <InlineData("F0E0D0C0B0A090807060504030201000", "F0E0D0C0B0A090807060504030201000")>
     Public Sub ClavesNoValidasLanzanCifraSimetricaException(key As String, iv As String)
         Assert.Throws(Of CifraSimetricaException)(Sub()

@@ -245,34 +245,37 @@ Namespace Criptografia.CifraSimetrica
     Private Sub ControlTamañosKey()
       'control de tamaños
       If Not MyBase.LogIsMensajeUnError Then
-        If ((Me.Key.Length / 2)) < (Me.LegalMinKeySize / 8) Then
+        ' Blanks between byte pairs pass IsNumeroHexadecimal, so only the digits are counted.
+        Dim longitudKey As Integer = Me.Key.Count(Function(caracter) Not Char.IsWhiteSpace(caracter))
+        Dim longitudIV As Integer = Me.IV.Count(Function(caracter) Not Char.IsWhiteSpace(caracter))
+        If ((longitudKey / 2)) < (Me.LegalMinKeySize / 8) Then
           MyBase.LogIsMensajeUnError = True
           MyBase.LogWriteLine(String.Format(CultureInfo.CurrentCulture, _
-          "La clave, tiene un tamaño de {0} bytes", ((Me.Key.Length) / 2) * 8))
+          "La clave, tiene un tamaño de {0} bytes", ((longitudKey) / 2) * 8))
           MyBase.LogWriteLine(String.Format(CultureInfo.CurrentCulture, _
           "y no coincide con su tamaño mínimo legal que es de {0} bytes", Me.LegalMinKeySize))
         End If
 
-        If ((Me.Key.Length / 2)) > (Me.LegalMaxKeySize / 8) Then
+        If ((longitudKey / 2)) > (Me.LegalMaxKeySize / 8) Then
           MyBase.LogIsMensajeUnError = True
           MyBase.LogWriteLine(String.Format(CultureInfo.CurrentCulture, _
-          "La clave, tiene un tamaño de {0} bytes", ((Me.Key.Length) / 2) * 8))
+          "La clave, tiene un tamaño de {0} bytes", ((longitudKey) / 2) * 8))
           MyBase.LogWriteLine(String.Format(CultureInfo.CurrentCulture, _
           "y no coincide con su tamaño máximo legal que es de {0} bytes", Me.LegalMaxKeySize))
         End If
 
-        If ((Me.IV.Length / 2)) < (Me.LegalMinBlockSize / 8) Then
+        If ((longitudIV / 2)) < (Me.LegalMinBlockSize / 8) Then
           MyBase.LogIsMensajeUnError = True
           MyBase.LogWriteLine(String.Format(CultureInfo.CurrentCulture, _
-          "El vetor de inicializacion (IV), tiene un tamaño de {0} bytes", ((Me.IV.Length) / 2) * 8))
+          "El vetor de inicializacion (IV), tiene un tamaño de {0} bytes", ((longitudIV) / 2) * 8))
           MyBase.LogWriteLine(String.Format(CultureInfo.CurrentCulture, _
           "y no coincide con su tamaño mínimo legal que es de {0} bytes", Me.LegalMinBlockSize))
         End If
 
-        If ((Me.IV.Length / 2)) > (Me.LegalMaxBlockSize / 8) Then
+        If ((longitudIV / 2)) > (Me.LegalMaxBlockSize / 8) Then
           MyBase.LogIsMensajeUnError = True
           MyBase.LogWriteLine(String.Format(CultureInfo.CurrentCulture, _
-           "El vetor de inicializacion (IV), tiene un tamaño de {0} bytes", ((Me.IV.Length) / 2) * 8))
+           "El vetor de inicializacion (IV), tiene un tamaño de {0} bytes", ((longitudIV) / 2) * 8))
           MyBase.LogWriteLine(String.Format(CultureInfo.CurrentCulture, _
           "y no coincide con su tamaño máximo legal que es de {0} bytes", Me.LegalMaxBlockSize))
         End If
