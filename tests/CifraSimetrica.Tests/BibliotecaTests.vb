@@ -3,6 +3,7 @@ Imports CifraSimetricaBiblioteca
 Imports CifraSimetricaBiblioteca.Util.Criptografia.CifraSimetrica
 Imports CifraSimetricaBiblioteca.Util.Criptografia.Hash
 Imports CifraSimetricaBiblioteca.Util.IO
+Imports CifraSimetricaBiblioteca.Util.Numeros
 Imports Xunit
 
 Public Class BibliotecaTests
@@ -99,6 +100,11 @@ Public Class BibliotecaTests
         Using otra As New FacadeDll(AlgoritmosCifradoSimetricoE.Aes, "0F0E0D0C0B0A09080706050403020100", "F0E0D0C0B0A090807060504030201000")
             Assert.Throws(Of CifraSimetricaException)(Function() otra.DescifraTexto(cifrado))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnDigitoQueNoEsDeLaBaseSeRechaza()
+        Assert.Throws(Of ArgumentOutOfRangeException)(Function() ConversionesEntreBasesNumericas.BinarioToDecimal("102"))
     End Sub
 
 End Class

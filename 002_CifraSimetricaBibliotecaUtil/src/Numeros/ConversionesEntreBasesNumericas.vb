@@ -339,9 +339,10 @@ Namespace Numeros
                     ' Para letras mayusculas 'A' tiene un valor de 10.
                     valorNumericoDecimal = DIGITOS.IndexOf(digito)
 
-                    ' This is not logged here; the catch block of this method logs it before it
-                    ' propagates.
-                    If (valorNumericoDecimal = -1) Then
+                    ' A character outside DIGITOS, or a digit not below the base, is not a digit of
+                    ' this base. This is not logged here; the catch block of this method logs it
+                    ' before it propagates.
+                    If (valorNumericoDecimal = -1 OrElse valorNumericoDecimal >= baseNumerica) Then
                         Using sw As New StringWriter()
                             sw.WriteLine("Problemas en la conversión numérica")
                             sw.WriteLine("Situación : {0}", ">" & System.Reflection.MethodBase.GetCurrentMethod().Module.Name & ">" & System.Reflection.MethodBase.GetCurrentMethod.DeclaringType.Name & ">" & System.Reflection.MethodBase.GetCurrentMethod().Name)
@@ -464,10 +465,12 @@ Namespace Numeros
                 Loop While numbase10 >= numerodecimal
 
                 ' The last quotient is always below the base, so the index is within DIGITOS. When
-                ' the input itself is below the base, this quotient is 0 and adds a leading zero:
-                ' 5 in base 16 returns "05".
-                c = DIGITOS.Chars(CInt(division))
-                sBuilder.Insert(0, c)
+                ' the input itself is below the base, this quotient is 0 and adds no leading zero:
+                ' 5 in base 16 returns "5".
+                If division > 0 Then
+                    c = DIGITOS.Chars(CInt(division))
+                    sBuilder.Insert(0, c)
+                End If
 
                 If (negativo) Then
                     sBuilder.Insert(0, "-"c)
