@@ -107,4 +107,13 @@ Public Class BibliotecaTests
         Assert.Throws(Of ArgumentOutOfRangeException)(Function() ConversionesEntreBasesNumericas.BinarioToDecimal("102"))
     End Sub
 
+    <Fact>
+    Public Sub CancelarUnHashAsincronoVuelveSinExcepcion()
+        Using hash As New HashCadena(TEXTO, HashMetodosE.Sha256Hash)
+            hash.CalculoAsincrono()
+            hash.CancelTask()
+            Assert.True(hash.IsCancelled)
+        End Using
+    End Sub
+
 End Class

@@ -88,6 +88,8 @@ Namespace Criptografia.Hash
         ''' crea la variable de control del token de la cancelacion de la Task
         ''' </summary>
         Private Sub CreateCancellation()
+            ' A source left from an earlier run is released with its registration.
+            If _toKenCancelacionSource IsNot Nothing Then _toKenCancelacionSource.Dispose()
             _toKenCancelacionSource = New Threading.CancellationTokenSource()
             _toKenCancelacionSource.Token.Register(AddressOf Me.ejecutarAlCancelarElProcesoDelegado, True)
         End Sub
@@ -101,10 +103,8 @@ Namespace Criptografia.Hash
         Public Sub CancelTask() Implements IHashCalculosAsincronos.CancelTask
             If _tareaLocal Is Nothing Then Exit Sub
 
+            ' The task sees the cancellation through its token; the caller's thread goes on.
             _toKenCancelacionSource.Cancel()
-
-            ' para ver si el proceso se cancelado y poder parar en seguida
-            _toKenCancelacionSource.Token.ThrowIfCancellationRequested()
 
         End Sub
 
