@@ -3,6 +3,7 @@ Imports CifraSimetricaBiblioteca
 Imports CifraSimetricaBiblioteca.Util.Criptografia.CifraSimetrica
 Imports CifraSimetricaBiblioteca.Util.Criptografia.Hash
 Imports CifraSimetricaBiblioteca.Util.IO
+Imports CifraSimetricaBiblioteca.Util.Log
 Imports CifraSimetricaBiblioteca.Util.Numeros
 Imports Xunit
 
@@ -113,6 +114,20 @@ Public Class BibliotecaTests
             hash.CalculoAsincrono()
             hash.CancelTask()
             Assert.True(hash.IsCancelled)
+        End Using
+    End Sub
+
+    Private Sub LogLiberado(sender As Object, e As EventArgs)
+    End Sub
+
+    <Fact>
+    Public Sub UnLogConQuienLoEscuchaSeClona()
+        Using log As New SbSencillo()
+            AddHandler log.Disposed, AddressOf LogLiberado
+            log.LogWriteLine(TEXTO)
+            Using copia = log.LogClone()
+                Assert.Equal(log.LogToString(), copia.LogToString())
+            End Using
         End Using
     End Sub
 

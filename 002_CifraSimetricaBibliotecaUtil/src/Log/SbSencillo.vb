@@ -27,6 +27,10 @@ Namespace Log
 
 #Region "Fields"
 
+        ''' <summary>
+        ''' The handlers are not serialized, so LogClone works whoever listens.
+        ''' </summary>
+        <NonSerialized()>
         Public Event Disposed As EventHandler(Of EventArgs)
 
         Private _disposedValue As Boolean
@@ -171,12 +175,12 @@ Namespace Log
 #Region "Objetos de bloqueo"
 
         ''' <summary>
-        ''' Both lock objects are Shared. Locked writes from all instances therefore wait on the
-        ''' same object.
+        ''' Each instance has its own lock objects, and both locked appends take the same one, so
+        ''' locked writes to one builder exclude each other.
         ''' </summary>
-        Private Shared _appendLineBloqueadaLook As New Object()
+        Private _appendLineBloqueadaLook As New Object()
 
-        Private Shared _appendBloqueadaLook As New Object()
+        Private _appendBloqueadaLook As New Object()
 
 #End Region
 
@@ -591,7 +595,7 @@ Namespace Log
                 ' afterwards.
                 If _bloqueoProcesosEscritura Then
 
-                    SyncLock _appendLineBloqueadaLook
+                    SyncLock _appendBloqueadaLook
                         _SB.AppendLine(texto)
                     End SyncLock
 
