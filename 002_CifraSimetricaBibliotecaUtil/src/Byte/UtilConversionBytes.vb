@@ -609,7 +609,7 @@ Public NotInheritable Class UtilConversionBytes
             Else
                 salida.WriteLine(" .... >>> PROBLEMAS")
                 salida.WriteLine("Valor Byte       = {0}", unByte)
-                salida.WriteLine("Valor Convertido = {0}", unEntero)
+                salida.WriteLine("Valor Convertido = {0}", unCaracter)
                 salida.WriteLine("Valor Esperado   = {0}", &H41)
             End If
 
@@ -621,8 +621,8 @@ Public NotInheritable Class UtilConversionBytes
                 salida.WriteLine(" .. OK")
             Else
                 salida.WriteLine(" .... >>> PROBLEMAS")
-                salida.WriteLine("Valor Byte       = {0}", unByte)
-                salida.WriteLine("Valor Convertido = {0}", unEntero)
+                salida.WriteLine("Valor Caracter   = {0}", unCaracter)
+                salida.WriteLine("Valor Convertido = {0}", unByte)
                 salida.WriteLine("Valor Esperado   = {0}", &H41)
             End If
 
