@@ -40,6 +40,15 @@ Public Class FormMainTres
     Private WithEvents _objUcCifraFichero As New UCPanelCifraFichero
     Private WithEvents _objUCDescifraFichero As New UCPanelDescifraFichero
 
+    Private Sub FormMainTres_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        ' Only the panel on show is a child of PanelSalida when this goes; the others go here.
+        _objUcPortada.Dispose()
+        _objUcCifraTexto.Dispose()
+        _objUCDescifraTexto.Dispose()
+        _objUcCifraFichero.Dispose()
+        _objUCDescifraFichero.Dispose()
+    End Sub
+
     Private Sub UcKeysSoloClave1_PropertyChanged(ByVal sender As System.Object, _
                                                  ByVal e As System.ComponentModel.PropertyChangedEventArgs) _
                                                  Handles UcKeysSoloClave1.PropertyChanged

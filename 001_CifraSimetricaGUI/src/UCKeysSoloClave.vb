@@ -26,7 +26,7 @@ Public Class UCKeysSoloClave
         End Set
     End Property
     Private Sub TextBoxKey_TextChanged(sender As Object, e As EventArgs) Handles TextBoxKey.TextChanged
-        OnPropertyChanged("key")
+        OnPropertyChanged("Key")
     End Sub
 
     Private _algoritmoCifrado As AlgoritmosCifradoSimetricoE = AlgoritmosCifradoSimetricoE.AES

@@ -15,6 +15,15 @@ Public Class UCPortadaMain
     Private WithEvents _objUcCifraFichero As New UCPanelCifraFichero
     Private WithEvents _objUCDescifraFichero As New UCPanelDescifraFichero
 
+    Private Sub UCPortadaMain_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        ' Only the panel on show is a child of PanelSalida when this goes; the others go here.
+        _objUcPortada.Dispose()
+        _objUcCifraTexto.Dispose()
+        _objUCDescifraTexto.Dispose()
+        _objUcCifraFichero.Dispose()
+        _objUCDescifraFichero.Dispose()
+    End Sub
+
 
     Private Sub ButtonCifraTexto_Click(sender As Object, e As EventArgs) Handles ButtonCifraTexto.Click
 

@@ -82,14 +82,14 @@ Public Class UCStatusStrip
 
         ' dibujado de la amarilla
         ' in the middle in Y
-        Dim inicioY As Integer = 15
-        Dim alturaBandaAmarilla As Integer = 17
-        ' The loop includes finY, so yellow covers rows 15 to 32 (18 rows). Red stays on rows 0 to
-        ' 14 (15 rows) and 33 to 50 (18 rows) of the 51.
+        Dim inicioY As Integer = 13
+        Dim alturaBandaAmarilla As Integer = 25
+        ' The loop stops before finY, so yellow covers rows 13 to 37 (25 rows), with red on rows 0
+        ' to 12 and 38 to 50 (13 rows each) of the 51: the 1:2:1 bands of the flag.
         Dim finY As Integer = inicioY + alturaBandaAmarilla
 
         For Ancho As Integer = 0 To bmp.Width - 1
-            For Alto As Integer = inicioY To finY
+            For Alto As Integer = inicioY To finY - 1
                 bmp.SetPixel(Ancho, Alto, Color.Yellow)
             Next
         Next

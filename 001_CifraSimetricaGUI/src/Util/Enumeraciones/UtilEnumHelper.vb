@@ -43,6 +43,10 @@ Namespace Util.Enumeraciones
             '[[Enum].ToString()]
             '-------------------------------------------------------
 
+            ' A combined flags value, or a value with no constant, has no field of its own, so its
+            ' text is returned as it is.
+            If constanteEnumeracion.[GetType]().GetField(constanteEnumeracion.ToString()) Is Nothing Then Return constanteEnumeracion.ToString
+
             'Obtiene el array de [DescriptionAttribute] configurado el la instrucción [ENUM]
             '-------------------------------------------------------------------------------
             Dim arrayDescripcion As [ComponentModel].[DescriptionAttribute]() = _
@@ -1200,10 +1204,14 @@ Namespace Util.Enumeraciones
         ''' </returns>
         Public Shared Function GetValues(ByVal enumType As [Type]) As Integer()
 
-            ' Enum.GetValues returns an array of the enum type itself, not Integer(). The cast to
-            ' Integer() is accepted for enums whose underlying type is Integer. For Long- or
-            ' Byte-based enums it raises InvalidCastException. Values come sorted by value.
-            Return CType([Enum].GetValues(enumType), Integer())
+            ' Enum.GetValues returns an array of the enum type itself, not Integer(), so each value
+            ' is converted, whatever the enum's underlying type. Values come sorted by value.
+            Dim valores As Array = [Enum].GetValues(enumType)
+            Dim enteros(valores.Length - 1) As Integer
+            For indice As Integer = 0 To valores.Length - 1
+                enteros(indice) = Convert.ToInt32(valores.GetValue(indice), CultureInfo.InvariantCulture)
+            Next
+            Return enteros
 
         End Function
 

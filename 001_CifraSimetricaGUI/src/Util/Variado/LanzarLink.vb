@@ -27,10 +27,10 @@ Namespace Util.Variado
         Public Shared Sub DobleClick(ByVal RecursoALanzar As String)
             ' Null or empty input is ignored silently.
             If Not String.IsNullOrEmpty(RecursoALanzar) Then
-                ' The network check applies to every resource, local files included. Without a
-                ' network, even the temporary page from MostarTextoToNavegador is not opened; the
-                ' user sees a warning and nothing is thrown.
-                If Not My.Computer.Network.IsAvailable Then
+                ' The network check applies to resources that are not local files. Without a
+                ' network the user sees a warning and nothing is thrown; a local file, such as the
+                ' temporary page from MostarTextoToNavegador, still opens.
+                If Not My.Computer.Network.IsAvailable AndAlso Not File.Exists(RecursoALanzar) Then
                     Dim DialogResult As DialogResult = MessageBox.Show( _
                     "No he podido cargar la página", _
                     "Problema - No hay conexión con Internet", _
@@ -265,6 +265,8 @@ Namespace Util.Variado
                 ' tmp3F2A.tmp becomes tmp3F2A.html.
                 NombreSin = Path.GetFileNameWithoutExtension(NombreFichero)
                 DirectorioTemporal = Path.GetDirectoryName(NombreFichero)
+                ' Only its name is used, so the empty file GetTempFileName made is removed.
+                File.Delete(NombreFichero)
 
                 If Not Directory.Exists(DirectorioTemporal) Then
                     Directory.CreateDirectory(DirectorioTemporal)
@@ -293,8 +295,7 @@ Namespace Util.Variado
                 sw.Close()
                 sw.Dispose()
                 sw = Nothing
-                ' Without a network DobleClick only shows its warning, and the pause and the
-                ' delete below still run.
+                ' The pause and the delete below run whether or not the page could be opened.
                 DobleClick(NombreFichero)
                 'Espero 20 segundo para esborrar
                 Dim pauseTime As Long = 20
