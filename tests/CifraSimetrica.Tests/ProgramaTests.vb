@@ -68,12 +68,23 @@ Public Class ProgramaTests
             Pulsar(cifra, "ButtonHacerOperacion")
             Dim cifrado = Buscar(cifra, "TextBoxTextoCifrado").Text
             Assert.Equal(" - Terminado sin problemas", Buscar(cifra, "TextBoxComprobacion").Text)
+            ' A save that fails keeps the text the user typed.
+            Using Responder("/proc/no_se_puede_escribir.txt")
+                Pulsar(cifra, "ButtonSave")
+            End Using
+            Assert.Equal("Problemas al guardar el texto.", Buscar(cifra, "TextBoxComprobacion").Text)
+            Assert.Equal(TEXTO, Buscar(cifra, "TextBoxTextoEnClaro").Text)
 
             Pulsar(portada, "ButtonDescifraTexto")
             Dim descifra = Buscar(portada, "UCPanelDescifraTexto")
             Buscar(descifra, "TextBoxTextoCifrado").Text = cifrado
             Pulsar(descifra, "ButtonHacerOperacion")
             Assert.Equal(TEXTO, Buscar(descifra, "TextBoxTextoDescifrado").Text)
+            Using Responder("/proc/no_se_puede_escribir.txt")
+                Pulsar(descifra, "ButtonSave")
+            End Using
+            Assert.Equal("Problemas al guardar el texto.", Buscar(descifra, "TextBoxComprobacion").Text)
+            Assert.Equal(cifrado, Buscar(descifra, "TextBoxTextoCifrado").Text)
         Finally
             portada.FindForm().Close()
         End Try
@@ -103,6 +114,13 @@ Public Class ProgramaTests
             Dim descifrado = Buscar(descifra, "UcEscogeNombreFicheroDescifrado").Text
             Pulsar(descifra, "ButtonHacerOperacion")
             Assert.Equal(TEXTO, File.ReadAllText(descifrado))
+
+            ' A name with a run of underscores, as "informe_.txt" gets, still has a suggestion.
+            Buscar(descifra, "UcEscogeNombreFicheroCifrado").Text = Path.Combine(carpeta.FullName, "informe___txt__.cifrada")
+            Buscar(descifra, "UcEscogeNombreFicheroDescifrado").Text = String.Empty
+            Buscar(descifra, "UcEscogeNombreFicheroCifrado").Focus()
+            Buscar(descifra, "UcEscogeNombreFicheroDescifrado").Focus()
+            Assert.Equal(Path.Combine(carpeta.FullName, "informe__descifrado__._txt"), Buscar(descifra, "UcEscogeNombreFicheroDescifrado").Text)
         Finally
             portada.FindForm().Close()
             carpeta.Delete(True)
@@ -163,53 +181,6 @@ Public Class ProgramaTests
             Assert.Contains("El valor del objeto claves es nothing", Buscar(cifra, "TextBoxTextoCifrado").Text)
             Assert.Equal("ERROR - El proceso no se ha realizado", Buscar(cifra, "TextBoxComprobacion").Text)
         End Using
-    End Sub
-
-    <Fact>
-    Public Sub UnFalloAlGuardarNoBorraElTextoDeEntrada()
-        Dim portada = FormMainConClaves()
-        Try
-            Pulsar(portada, "ButtonCifraTexto")
-            Dim cifra = Buscar(portada, "UCPanelCifraTexto")
-            Buscar(cifra, "TextBoxTextoEnClaro").Text = TEXTO
-            Pulsar(cifra, "ButtonHacerOperacion")
-            Dim cifrado = Buscar(cifra, "TextBoxTextoCifrado").Text
-            Using Responder("/proc/no_se_puede_escribir.txt")
-                Pulsar(cifra, "ButtonSave")
-            End Using
-            Assert.Equal("Problemas al guardar el texto.", Buscar(cifra, "TextBoxComprobacion").Text)
-            Assert.Equal(TEXTO, Buscar(cifra, "TextBoxTextoEnClaro").Text)
-
-            Pulsar(portada, "ButtonDescifraTexto")
-            Dim descifra = Buscar(portada, "UCPanelDescifraTexto")
-            Buscar(descifra, "TextBoxTextoCifrado").Text = cifrado
-            Pulsar(descifra, "ButtonHacerOperacion")
-            Using Responder("/proc/no_se_puede_escribir.txt")
-                Pulsar(descifra, "ButtonSave")
-            End Using
-            Assert.Equal("Problemas al guardar el texto.", Buscar(descifra, "TextBoxComprobacion").Text)
-            Assert.Equal(cifrado, Buscar(descifra, "TextBoxTextoCifrado").Text)
-        Finally
-            portada.FindForm().Close()
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub ElNombreDescifradoSeSugiereConVariosGuionesBajos()
-        Dim carpeta = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName()))
-        Dim portada = FormMainConClaves()
-        Try
-            Dim cifrado = Path.Combine(carpeta.FullName, "informe___txt__.cifrada")
-            File.WriteAllText(cifrado, TEXTO)
-            Pulsar(portada, "ButtonDescifraFichero")
-            Dim descifra = Buscar(portada, "UCPanelDescifraFichero")
-            Buscar(descifra, "UcEscogeNombreFicheroCifrado").Text = cifrado
-            Buscar(descifra, "UcEscogeNombreFicheroDescifrado").Focus()
-            Assert.Equal(Path.Combine(carpeta.FullName, "informe__descifrado__._txt"), Buscar(descifra, "UcEscogeNombreFicheroDescifrado").Text)
-        Finally
-            portada.FindForm().Close()
-            carpeta.Delete(True)
-        End Try
     End Sub
 
     <Fact>
