@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 
 Friend Class FormMainAyudaContenido
 
-    Private Sub FormPruebasAyudaContenido_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FormMainAyudaContenido_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim descripcion As String = Util.Formularios.TextosFormularios.TextoParaBarraTitulo()
         ' Replaces the designer caption "Ayuda" at load, appending the application title.
         Me.Text = "Ayuda - " & descripcion

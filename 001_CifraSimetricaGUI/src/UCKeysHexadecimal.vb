@@ -114,10 +114,10 @@ Public Class UCKeysHexadecimal
     ''' <remarks></remarks>
     Private Sub AccionComboBoxCifraSelectedIndexChanged()
 
-        Dim _ignore As Boolean = True
-        Dim _valor As AlgoritmosCifradoSimetricoE
-        Dim _mensajeError As String = String.Empty
-        UtilEnumHelper.TryParse(Of AlgoritmosCifradoSimetricoE)(Me.ComboBoxCifra.SelectedItem.ToString(), _ignore, _valor, _mensajeError)
+        Dim ignoreCase As Boolean = True
+        Dim valor As AlgoritmosCifradoSimetricoE
+        Dim mensajeError As String = String.Empty
+        UtilEnumHelper.TryParse(Of AlgoritmosCifradoSimetricoE)(Me.ComboBoxCifra.SelectedItem.ToString(), ignoreCase, valor, mensajeError)
 
     End Sub
 
@@ -189,33 +189,33 @@ Public Class UCKeysHexadecimal
     Private Sub AccionCargarAyuda()
 
         ' IV
-        Dim _sb As New Text.StringBuilder
-        _sb.AppendLine("IV (Vector de inicialización)")
-        _sb.AppendLine("Esta cadena se utiliza para empezar cada proceso de encriptación. ")
-        _sb.AppendLine("Para cifrar cada bloque del texto, el algoritmo de cifrado ")
-        _sb.AppendLine("mezcla (de alguna forma)  la clave y el bloque anterior, ")
-        _sb.AppendLine("y usa la mezcla para cifrar el bloque.  ")
-        _sb.AppendLine("Esto funciona con todos los bloques del texto excepto con el ")
-        _sb.AppendLine("primero porque no existe ningún bloque anterior (evidentemente).")
-        _sb.AppendLine("Para este único caso se usa el vector de inicialización  que hace")
-        _sb.AppendLine("las funciones de bloque anterior para el premier bloque de texto.")
-        _sb.AppendLine("Un error común es utilizar la misma cadena de inicialización en ")
-        _sb.AppendLine("todas las encriptaciones. En ese caso, el resultado de las ")
-        _sb.AppendLine("encriptaciones es similar, pudiendo ahorrarle mucho trabajo a un   ")
-        _sb.AppendLine("hacker en el desciframiento de los datos. ")
-        Me.TextBoxIV.ZBotonAyudaTextoEmergente = _sb.ToString()
+        Dim sb As New Text.StringBuilder
+        sb.AppendLine("IV (Vector de inicialización)")
+        sb.AppendLine("Esta cadena se utiliza para empezar cada proceso de encriptación. ")
+        sb.AppendLine("Para cifrar cada bloque del texto, el algoritmo de cifrado ")
+        sb.AppendLine("mezcla (de alguna forma)  la clave y el bloque anterior, ")
+        sb.AppendLine("y usa la mezcla para cifrar el bloque.  ")
+        sb.AppendLine("Esto funciona con todos los bloques del texto excepto con el ")
+        sb.AppendLine("primero porque no existe ningún bloque anterior (evidentemente).")
+        sb.AppendLine("Para este único caso se usa el vector de inicialización  que hace")
+        sb.AppendLine("las funciones de bloque anterior para el premier bloque de texto.")
+        sb.AppendLine("Un error común es utilizar la misma cadena de inicialización en ")
+        sb.AppendLine("todas las encriptaciones. En ese caso, el resultado de las ")
+        sb.AppendLine("encriptaciones es similar, pudiendo ahorrarle mucho trabajo a un   ")
+        sb.AppendLine("hacker en el desciframiento de los datos. ")
+        Me.TextBoxIV.ZBotonAyudaTextoEmergente = sb.ToString()
 
         ' Key
-        _sb = New Text.StringBuilder
-        _sb.AppendLine("Key (llave) ")
-        _sb.AppendLine("Esta es la principal información para encriptar y desencriptar en ")
-        _sb.AppendLine("los algoritmos simétricos. Toda la seguridad del sistema depende ")
-        _sb.AppendLine("de dónde esté esta llave, cómo esté compuesta y quién tiene acceso. ")
-        _sb.AppendLine("El largo de las llaves depende del algoritmo. ")
-        Me.TextBoxKey.ZBotonAyudaTextoEmergente = _sb.ToString()
+        sb = New Text.StringBuilder
+        sb.AppendLine("Key (llave) ")
+        sb.AppendLine("Esta es la principal información para encriptar y desencriptar en ")
+        sb.AppendLine("los algoritmos simétricos. Toda la seguridad del sistema depende ")
+        sb.AppendLine("de dónde esté esta llave, cómo esté compuesta y quién tiene acceso. ")
+        sb.AppendLine("El largo de las llaves depende del algoritmo. ")
+        Me.TextBoxKey.ZBotonAyudaTextoEmergente = sb.ToString()
 
         ' Libero
-        _sb = Nothing
+        sb = Nothing
 
     End Sub
 
@@ -224,15 +224,15 @@ Public Class UCKeysHexadecimal
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub AccionBotonLoad()
-        Dim _objMenuArchivo As New MenuArchivo()
+        Dim objMenuArchivo As New MenuArchivo()
         ' The file is read by position, not by label, so this sequence must stay in step with the
         ' nine lines written by AccionBotonSave. Adding, removing or reordering a line there
         ' shifts every value read here.
-        Dim _stringEntrada As String = _objMenuArchivo.Accion_ArchivoAbrir()
-        Using sreader2 As New StringReader(_stringEntrada)
+        Dim stringEntrada As String = objMenuArchivo.Accion_ArchivoAbrir()
+        Using reader As New StringReader(stringEntrada)
 
-            Dim _linea As String
-            Dim _enumString As String
+            Dim linea As String
+            Dim enumString As String
 
             Try
 
@@ -241,24 +241,24 @@ Public Class UCKeysHexadecimal
 
                 ' Leo
                 ' Leo las cabeceras y las fechas sin tratarlas
-                _linea = sreader2.ReadLine() ' Claves:
+                linea = reader.ReadLine() ' Claves:
                 ' Both date lines are read only to skip them, so their culture-dependent format
                 ' never affects loading.
-                _linea = sreader2.ReadLine() ' FECHA (UTC)  :...
-                _linea = sreader2.ReadLine() ' FECHA (Local) 
-                _linea = sreader2.ReadLine() ' Algoritmo Cifrado
+                linea = reader.ReadLine() ' FECHA (UTC)  :...
+                linea = reader.ReadLine() ' FECHA (Local) 
+                linea = reader.ReadLine() ' Algoritmo Cifrado
                 ' This is the enum name that AccionBotonSave writes with ToString. Renaming an
                 ' enum member makes files saved earlier name a value that no longer exists.
-                _enumString = sreader2.ReadLine() ' Nombre del algoritmo
-                Me._objmanejadoEnumCombo.SetValor(_enumString)
+                enumString = reader.ReadLine() ' Nombre del algoritmo
+                Me._objmanejadoEnumCombo.SetValor(enumString)
 
-                _linea = sreader2.ReadLine() ' Clave
-                _linea = sreader2.ReadLine() ' valor de la clave
-                Me.TextBoxKey.Text = _linea
+                linea = reader.ReadLine() ' Clave
+                linea = reader.ReadLine() ' valor de la clave
+                Me.TextBoxKey.Text = linea
 
-                _linea = sreader2.ReadLine() ' IV
-                _linea = sreader2.ReadLine() ' valor del IV
-                Me.TextBoxIV.Text = _linea
+                linea = reader.ReadLine() ' IV
+                linea = reader.ReadLine() ' valor del IV
+                Me.TextBoxIV.Text = linea
 
             Catch ex As Exception
                 Throw
@@ -276,9 +276,9 @@ Public Class UCKeysHexadecimal
     ''' <remarks></remarks>
     Private Sub AccionBotonSave()
 
-        ' The zero value of the enum is taken to mean that no algorithm has been chosen. Key and
-        ' IV generation, and the file itself, need a real algorithm.
-        If (Me.AlgoritmoCifrado = 0) Then
+        ' None means that no algorithm has been chosen. Key and IV generation, and the file
+        ' itself, need a real algorithm.
+        If (Me.AlgoritmoCifrado = AlgoritmosCifradoSimetricoE.None) Then
 
             Throw New ArgumentException("Es necesario elegir un algoritmo de cifrado")
 
@@ -298,23 +298,23 @@ Public Class UCKeysHexadecimal
 
         ' The current culture only shapes the two date lines. The algorithm name, key and IV are
         ' plain strings and come out the same in any locale.
-        Using sw2 As New StringWriter(System.Globalization.CultureInfo.CurrentCulture)
+        Using writer As New StringWriter(System.Globalization.CultureInfo.CurrentCulture)
 
-            sw2.WriteLine("Claves: ")
-            sw2.WriteLine("FECHA (UTC)  : " + Date.Now.ToUniversalTime.ToString())
-            sw2.WriteLine("FECHA (Local): " + Date.Now.ToLongDateString() + " a las " + Date.Now.ToLongTimeString() + " horas")
-            sw2.WriteLine("Algoritmo Cifrado")
-            sw2.WriteLine(Me.AlgoritmoCifrado.ToString)
-            sw2.WriteLine("Clave")
-            sw2.WriteLine(Me.Key)
-            sw2.WriteLine("IV (Vector inicializacion)")
-            sw2.WriteLine(Me.IV)
+            writer.WriteLine("Claves: ")
+            writer.WriteLine("FECHA (UTC)  : " + Date.Now.ToUniversalTime.ToString())
+            writer.WriteLine("FECHA (Local): " + Date.Now.ToLongDateString() + " a las " + Date.Now.ToLongTimeString() + " horas")
+            writer.WriteLine("Algoritmo Cifrado")
+            writer.WriteLine(Me.AlgoritmoCifrado.ToString)
+            writer.WriteLine("Clave")
+            writer.WriteLine(Me.Key)
+            writer.WriteLine("IV (Vector inicializacion)")
+            writer.WriteLine(Me.IV)
 
-            sw2.Flush()
-            Dim _objMenuArchivo As New MenuArchivo()
+            writer.Flush()
+            Dim objMenuArchivo As New MenuArchivo()
             ' At this point the whole text, key included, exists as one in-memory string. It goes
             ' to the save-as dialog only after the three checks above have passed.
-            _objMenuArchivo.Accion_ArchivoGuardarComo(sw2.ToString())
+            objMenuArchivo.Accion_ArchivoGuardarComo(writer.ToString())
 
         End Using
 
@@ -327,14 +327,14 @@ Public Class UCKeysHexadecimal
     ''' <remarks></remarks>
     Private Sub AccionButtonGenerarKeyAleatoria()
 
-        Dim _byteRandom As Byte()
+        Dim byteRandom As Byte()
 
         ' Genero un secuencia de bytes aleatra
-        _byteRandom = CifraSimetricaClave.GenerateKey(Me.AlgoritmoCifrado)
+        byteRandom = CifraSimetricaClave.GenerateKey(Me.AlgoritmoCifrado)
         ' The byte count comes from the algorithm selected at this moment. Changing the algorithm
         ' afterwards does not regenerate or clear the key, so the key can end up sized for a
         ' different cipher.
-        Me.TextBoxKey.Text = UtilConversionBytes.MatrizBytesToCadenaConNumerosHexadecimales(_byteRandom)
+        Me.TextBoxKey.Text = UtilConversionBytes.MatrizBytesToCadenaConNumerosHexadecimales(byteRandom)
 
     End Sub
 
@@ -345,13 +345,13 @@ Public Class UCKeysHexadecimal
     ''' <remarks></remarks>
     Private Sub AccionButtonGenerarIVAleatorio()
 
-        Dim _byteRandom As Byte()
+        Dim byteRandom As Byte()
 
         ' Genero un secuencia de bytes aleatra
-        _byteRandom = CifraSimetricaClave.GenerateIV(Me.AlgoritmoCifrado)
+        byteRandom = CifraSimetricaClave.GenerateIV(Me.AlgoritmoCifrado)
         ' Like the random key, the IV length follows the algorithm selected now and is not updated
         ' when the selection changes.
-        Me.TextBoxIV.Text = UtilConversionBytes.MatrizBytesToCadenaConNumerosHexadecimales(_byteRandom)
+        Me.TextBoxIV.Text = UtilConversionBytes.MatrizBytesToCadenaConNumerosHexadecimales(byteRandom)
 
     End Sub
 

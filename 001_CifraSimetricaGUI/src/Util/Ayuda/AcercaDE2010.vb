@@ -3,7 +3,7 @@ Imports System.Text
 
 Namespace Util.Ayuda
 Public NotInheritable Class AcercaDE2010
-    Private Sub AboutBox1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub AcercaDE2010_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim titulo As String
 
         ' Inicializar el formulario escribiendo datos de versión 
@@ -24,11 +24,11 @@ Public NotInheritable Class AcercaDE2010
         LabelCopyright.Text = String.Format(Globalization.CultureInfo.CurrentCulture, "Copyright:  {0} ", My.Application.Info.Copyright)
         LabelCompanyName.Text = String.Format(Globalization.CultureInfo.CurrentCulture, "Compañía:   {0} ", My.Application.Info.CompanyName)
         ' WriteLine puts the heading and description on separate lines, each ending in a newline.
-        Using Lector = New StringWriter(Globalization.CultureInfo.CurrentCulture)
-            Lector.WriteLine("Descripcion: ")
-            Lector.WriteLine(My.Application.Info.Description)
-            Lector.Flush()
-            TextBoxDescription.Text = Lector.ToString
+        Using Escritor = New StringWriter(Globalization.CultureInfo.CurrentCulture)
+            Escritor.WriteLine("Descripcion: ")
+            Escritor.WriteLine(My.Application.Info.Description)
+            Escritor.Flush()
+            TextBoxDescription.Text = Escritor.ToString
         End Using
     End Sub
 

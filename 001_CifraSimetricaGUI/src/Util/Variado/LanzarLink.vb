@@ -31,7 +31,7 @@ Namespace Util.Variado
                 ' network the user sees a warning and nothing is thrown; a local file, such as the
                 ' temporary page from MostarTextoToNavegador, still opens.
                 If Not My.Computer.Network.IsAvailable AndAlso Not File.Exists(RecursoALanzar) Then
-                    Dim DialogResult As DialogResult = MessageBox.Show( _
+                    MessageBox.Show( _
                     "No he podido cargar la página", _
                     "Problema - No hay conexión con Internet", _
                     MessageBoxButtons.OK, _
@@ -230,13 +230,13 @@ Namespace Util.Variado
                 'Espero 2 segundo para esborrar, para que de tiempo a editor
                 Dim pauseTime As Long = 2
                 Dim start As DateTime = DateTime.Now
-                Dim stop_Renamed As DateTime = start.AddSeconds(pauseTime)
+                Dim finPausa As DateTime = start.AddSeconds(pauseTime)
 
                 Do
                     ' DoEvents keeps the window responsive during the pause but lets other UI
                     ' events run inside this call.
                     Application.DoEvents()
-                Loop While DateTime.Compare(DateTime.Now, stop_Renamed) < 0
+                Loop While DateTime.Compare(DateTime.Now, finPausa) < 0
                 File.Delete(NombreFichero)
             Catch ex As System.Exception
                 Throw
@@ -302,11 +302,11 @@ Namespace Util.Variado
                 ' The page is deleted 20 seconds after launch, so the browser has to load it
                 ' within that time.
                 Dim start As DateTime = DateTime.Now
-                Dim stop_Renamed As DateTime = start.AddSeconds(pauseTime)
+                Dim finPausa As DateTime = start.AddSeconds(pauseTime)
 
                 Do
                     Application.DoEvents()
-                Loop While DateTime.Compare(DateTime.Now, stop_Renamed) < 0
+                Loop While DateTime.Compare(DateTime.Now, finPausa) < 0
                 File.Delete(NombreFichero)
             Catch ex As System.Exception
                 Throw
