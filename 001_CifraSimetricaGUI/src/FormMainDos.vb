@@ -46,23 +46,20 @@ Public Class FormMainDos
 
 
     Private Sub EligePanel()
-        If RadioButtonOperacionNinguna.Checked Then : Clear()
-        End If
-        Dim blnRespuesta As Boolean = True
+        If RadioButtonOperacionNinguna.Checked Then Clear()
         If RadioButtonOperacionCifra.Checked Then
             Select Case RadioButtonDondeFicheros.Checked
-                Case blnRespuesta : AccionCifraFichero()
+                Case True : AccionCifraFichero()
                 Case Else : AccionCifraTexto()
             End Select
         End If
         If RadioButtonOperacionDescifra.Checked Then
             Select Case RadioButtonDondeFicheros.Checked
-                Case blnRespuesta : AccionDescifraFichero()
+                Case True : AccionDescifraFichero()
                 Case Else : AccionDescifraTexto()
             End Select
         End If
-        If (Not RadioButtonOperacionNinguna.Checked AndAlso Not RadioButtonOperacionCifra.Checked AndAlso Not RadioButtonOperacionDescifra.Checked) Then : Clear()
-        End If
+        If (Not RadioButtonOperacionNinguna.Checked AndAlso Not RadioButtonOperacionCifra.Checked AndAlso Not RadioButtonOperacionDescifra.Checked) Then Clear()
     End Sub
     Private Sub AccionCifraTexto()
         Try

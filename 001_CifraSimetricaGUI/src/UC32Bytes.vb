@@ -53,9 +53,8 @@ Friend Class UC32Bytes
         Dim maxTamañoDeClaveBites As Integer = 0
         Dim maxTamañoDeOctetos As Integer = 0
 
-        ' Zero is the 'None' value. The check runs before any state is stored, so a rejected call
-        ' keeps the previous settings.
-        If (algoritmoDeCifrado = 0) Then
+        ' The check runs before any state is stored, so a rejected call keeps the previous settings.
+        If (algoritmoDeCifrado = AlgoritmosCifradoSimetricoE.None) Then
             Dim msg As String = "Debe existir un algoritmo de cifrado.: Recibido un valor 'None' "
             TextBoxResultado.Text = msg
             Throw New ArgumentException(msg, "AlgoritmoDeCifrado")
@@ -105,8 +104,7 @@ Friend Class UC32Bytes
                 ' divide exactly: 256 bits gives 32 octets (four columns), 192 bits gives 24
                 ' (three columns).
                 maxTamañoDeOctetos = maxTamañoDeClaveBites / 8
-                Dim t As String = $"{maxTamañoDeClaveBites} bites  ({maxTamañoDeOctetos} octetos)"
-                Me.TextBoxBites.Text = t
+                Me.TextBoxBites.Text = $"{maxTamañoDeClaveBites} bites  ({maxTamañoDeOctetos} octetos)"
             End With
         End Using
 
@@ -177,8 +175,8 @@ Friend Class UC32Bytes
     End Sub
 
     Private Sub AccionGenerarClaveAleatotria()
-        ' Clicking before ZMoverDatosToDialog has run leaves this field at zero and lands here.
-        If (_algoritmoDeCifrado = 0) Then
+        ' Clicking before ZMoverDatosToDialog has run leaves this field at None and lands here.
+        If (_algoritmoDeCifrado = AlgoritmosCifradoSimetricoE.None) Then
             Dim msg As String = "Debe existir un algoritmo de cifrado.: Recibido un valor 'None' "
             TextBoxResultado.Text = msg
             Throw New ArgumentException(msg, "AlgoritmoDeCifrado")

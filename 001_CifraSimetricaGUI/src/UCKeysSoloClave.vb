@@ -117,8 +117,7 @@ Public Class UCKeysSoloClave
 
     Private Sub AccionBotonSave()
 
-        ' The enum's zero value is treated as no algorithm chosen.
-        If AlgoritmoCifrado = 0 Then Throw New ArgumentException("Es necesario elegir un algoritmo de cifrado")
+        If AlgoritmoCifrado = AlgoritmosCifradoSimetricoE.None Then Throw New ArgumentException("Es necesario elegir un algoritmo de cifrado")
         If TextBoxKey.Text.Length = 0 Then Throw New ArgumentException("Debe existir una clave de cifrado")
 
         Using sw As New StringWriter(System.Globalization.CultureInfo.CurrentCulture)

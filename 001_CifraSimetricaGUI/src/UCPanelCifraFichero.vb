@@ -225,11 +225,7 @@ Public Class UCPanelCifraFichero
         newName = newName & cifradoSufFijo
 
 
-        Dim TempNameT As String
-        TempNameT = System.IO.Path.Combine(temp.DirectoryName, newName)
-
-
-        UcEscogeNombreFicheroCifrado.Text = TempNameT
+        UcEscogeNombreFicheroCifrado.Text = System.IO.Path.Combine(temp.DirectoryName, newName)
 
     End Sub
 End Class

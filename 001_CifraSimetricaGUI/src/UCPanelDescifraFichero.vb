@@ -256,9 +256,8 @@ Public Class UCPanelDescifraFichero
 
             If esNomnreGenerado = True Then
 
-                Dim StringPathFileName As String = Path.Combine(miFicheroInfo.DirectoryName, 
+                Me.UcEscogeNombreFicheroDescifrado.Text = Path.Combine(miFicheroInfo.DirectoryName, 
                      stringFileName)
-                Me.UcEscogeNombreFicheroDescifrado.Text = StringPathFileName
 
             End If
 
