@@ -26,8 +26,8 @@ Namespace Criptografia.CifraSimetrica
         Public Sub New(ByVal algoritmoDeCifrado As AlgoritmosCifradoSimetricoE, ByVal Key As Byte(), ByVal IV As Byte())
             MyBase.New(algoritmoDeCifrado, Key, IV)
         End Sub
-        Public Sub New(ByVal algoritmoDeCifrado As AlgoritmosCifradoSimetricoE, ByVal KeyCadenaHexadecimal As String, ByVal IVKCadenaHexadecimal As String)
-            MyBase.New(algoritmoDeCifrado, KeyCadenaHexadecimal, IVKCadenaHexadecimal)
+        Public Sub New(ByVal algoritmoDeCifrado As AlgoritmosCifradoSimetricoE, ByVal KeyCadenaHexadecimal As String, ByVal IVCadenaHexadecimal As String)
+            MyBase.New(algoritmoDeCifrado, KeyCadenaHexadecimal, IVCadenaHexadecimal)
         End Sub
 
         '----------------------------------------------------------------------------
@@ -224,7 +224,7 @@ Namespace Criptografia.CifraSimetrica
                         Dim bytebuffer(4096) As Byte
                         Dim bytesFichero As Long = fileInput.Length
                         Dim bytesRealizados As Long = 0
-                        Dim chunkBytesos As Integer
+                        Dim chunkBytes As Integer
 
                         'Hay un proveedor "ProviderCripto" cuyos atributos son complejos 
                         'y que no se pueden cambiar.(ABc)
@@ -248,12 +248,12 @@ Namespace Criptografia.CifraSimetrica
 
                         Using cryptoStream = New CryptoStream(fileOutput, transformacion, CryptoStreamMode.Write)
                             While bytesRealizados < bytesFichero
-                                chunkBytesos = fileInput.Read(bytebuffer, 0, 4096)
-                                cryptoStream.Write(bytebuffer, 0, chunkBytesos)
+                                chunkBytes = fileInput.Read(bytebuffer, 0, 4096)
+                                cryptoStream.Write(bytebuffer, 0, chunkBytes)
                                 'bytesRealizados es como estoy
-                                bytesRealizados += chunkBytesos
+                                bytesRealizados += chunkBytes
                                 'Para Contardor en consola
-                                Console.WriteLine("Processed {0} bytes, {1} bytes total", chunkBytesos, bytesRealizados)
+                                Console.WriteLine("Processed {0} bytes, {1} bytes total", chunkBytes, bytesRealizados)
 
                                 'Para utilización gráfica
                                 RaiseEvent PorcentajeRealizado(Me, New PorcentajeRealizadoEventArgs(bytesRealizados, bytesFichero))
@@ -509,7 +509,7 @@ Namespace Criptografia.CifraSimetrica
 
                 Dim claro As String = "1234567890"
                 Dim cifrado As String = String.Empty
-                Dim desCldao As String = String.Empty
+                Dim descifrado As String = String.Empty
 
 
                 'Ahora si que si:
@@ -527,28 +527,28 @@ Namespace Criptografia.CifraSimetrica
                 algoritmoCifrado = AlgoritmosCifradoSimetricoE.DES
                 'Cifrar y DesCifrar
                 cifrado = CodificarUnaCadena(claro, Clave, Clave_IV, algoritmoCifrado, CryptoActionE.Cifra)
-                desCldao = CodificarUnaCadena(cifrado, Clave, Clave_IV, algoritmoCifrado, CryptoActionE.Descifra)
-                If String.Equals(claro, desCldao) = False Then
+                descifrado = CodificarUnaCadena(cifrado, Clave, Clave_IV, algoritmoCifrado, CryptoActionE.Descifra)
+                If String.Equals(claro, descifrado) = False Then
                     huboError = True
                 End If
                 sw.WriteLine("-------------------")
-                sw.WriteLine("Algoritmo Cifrado  = : [{0}]  [{1}] ", algoritmoCifrado.ToString, String.Equals(claro, desCldao))
+                sw.WriteLine("Algoritmo Cifrado  = : [{0}]  [{1}] ", algoritmoCifrado.ToString, String.Equals(claro, descifrado))
                 sw.WriteLine("Texto Claro        = : [{0}] ", claro.Length)
                 sw.WriteLine("Texto Cifrado      = : [{0}] ", cifrado.Length)
-                sw.WriteLine("Texto Descifrado   = : [{0}] ", desCldao.Length)
+                sw.WriteLine("Texto Descifrado   = : [{0}] ", descifrado.Length)
 
                 algoritmoCifrado = AlgoritmosCifradoSimetricoE.RC2
                 'Cifrar y DesCifrar
                 cifrado = CodificarUnaCadena(claro, Clave, Clave_IV, algoritmoCifrado, CryptoActionE.Cifra)
-                desCldao = CodificarUnaCadena(cifrado, Clave, Clave_IV, algoritmoCifrado, CryptoActionE.Descifra)
-                If String.Equals(claro, desCldao) = False Then
+                descifrado = CodificarUnaCadena(cifrado, Clave, Clave_IV, algoritmoCifrado, CryptoActionE.Descifra)
+                If String.Equals(claro, descifrado) = False Then
                     huboError = True
                 End If
                 sw.WriteLine("-------------------")
-                sw.WriteLine("Algoritmo Cifrado  = : [{0}]  [{1}] ", algoritmoCifrado.ToString, String.Equals(claro, desCldao))
+                sw.WriteLine("Algoritmo Cifrado  = : [{0}]  [{1}] ", algoritmoCifrado.ToString, String.Equals(claro, descifrado))
                 sw.WriteLine("Texto Claro        = : [{0}] ", claro.Length)
                 sw.WriteLine("Texto Cifrado      = : [{0}] ", cifrado.Length)
-                sw.WriteLine("Texto Descifrado   = : [{0}] ", desCldao.Length)
+                sw.WriteLine("Texto Descifrado   = : [{0}] ", descifrado.Length)
 
                 'Preparación para el uso CLave y Clave_IV
                 '-----------------------------------------
@@ -558,41 +558,41 @@ Namespace Criptografia.CifraSimetrica
                 algoritmoCifrado = AlgoritmosCifradoSimetricoE.TripleDES
                 'Cifrar y DesCifrar
                 cifrado = CodificarUnaCadena(claro, Clave, Clave_IV, algoritmoCifrado, CryptoActionE.Cifra)
-                desCldao = CodificarUnaCadena(cifrado, Clave, Clave_IV, algoritmoCifrado, CryptoActionE.Descifra)
-                If String.Equals(claro, desCldao) = False Then
+                descifrado = CodificarUnaCadena(cifrado, Clave, Clave_IV, algoritmoCifrado, CryptoActionE.Descifra)
+                If String.Equals(claro, descifrado) = False Then
                     huboError = True
                 End If
                 sw.WriteLine("-------------------")
-                sw.WriteLine("Algoritmo Cifrado  = : [{0}]  [{1}] ", algoritmoCifrado.ToString, String.Equals(claro, desCldao))
+                sw.WriteLine("Algoritmo Cifrado  = : [{0}]  [{1}] ", algoritmoCifrado.ToString, String.Equals(claro, descifrado))
                 sw.WriteLine("Texto Claro        = : [{0}] ", claro.Length)
                 sw.WriteLine("Texto Cifrado      = : [{0}] ", cifrado.Length)
-                sw.WriteLine("Texto Descifrado   = : [{0}] ", desCldao.Length)
+                sw.WriteLine("Texto Descifrado   = : [{0}] ", descifrado.Length)
 
                 algoritmoCifrado = AlgoritmosCifradoSimetricoE.Rijndael
                 'Cifrar y DesCifrar
                 cifrado = CodificarUnaCadena(claro, Clave, Clave_IV, algoritmoCifrado, CryptoActionE.Cifra)
-                desCldao = CodificarUnaCadena(cifrado, Clave, Clave_IV, algoritmoCifrado, CryptoActionE.Descifra)
-                If String.Equals(claro, desCldao) = False Then
+                descifrado = CodificarUnaCadena(cifrado, Clave, Clave_IV, algoritmoCifrado, CryptoActionE.Descifra)
+                If String.Equals(claro, descifrado) = False Then
                     huboError = True
                 End If
                 sw.WriteLine("-------------------")
-                sw.WriteLine("Algoritmo Cifrado  = : [{0}]  [{1}] ", algoritmoCifrado.ToString, String.Equals(claro, desCldao))
+                sw.WriteLine("Algoritmo Cifrado  = : [{0}]  [{1}] ", algoritmoCifrado.ToString, String.Equals(claro, descifrado))
                 sw.WriteLine("Texto Claro        = : [{0}] ", claro.Length)
                 sw.WriteLine("Texto Cifrado      = : [{0}] ", cifrado.Length)
-                sw.WriteLine("Texto Descifrado   = : [{0}] ", desCldao.Length)
+                sw.WriteLine("Texto Descifrado   = : [{0}] ", descifrado.Length)
 
                 algoritmoCifrado = AlgoritmosCifradoSimetricoE.Aes
                 'Cifrar y DesCifrar
                 cifrado = CodificarUnaCadena(claro, Clave, Clave_IV, algoritmoCifrado, CryptoActionE.Cifra)
-                desCldao = CodificarUnaCadena(cifrado, Clave, Clave_IV, algoritmoCifrado, CryptoActionE.Descifra)
-                If String.Equals(claro, desCldao) = False Then
+                descifrado = CodificarUnaCadena(cifrado, Clave, Clave_IV, algoritmoCifrado, CryptoActionE.Descifra)
+                If String.Equals(claro, descifrado) = False Then
                     huboError = True
                 End If
                 sw.WriteLine("-------------------")
-                sw.WriteLine("Algoritmo Cifrado  = : [{0}]  [{1}] ", algoritmoCifrado.ToString, String.Equals(claro, desCldao))
+                sw.WriteLine("Algoritmo Cifrado  = : [{0}]  [{1}] ", algoritmoCifrado.ToString, String.Equals(claro, descifrado))
                 sw.WriteLine("Texto Claro        = : [{0}] ", claro.Length)
                 sw.WriteLine("Texto Cifrado      = : [{0}] ", cifrado.Length)
-                sw.WriteLine("Texto Descifrado   = : [{0}] ", desCldao.Length)
+                sw.WriteLine("Texto Descifrado   = : [{0}] ", descifrado.Length)
 
 
                 sw.WriteLine("-------------------")

@@ -27,10 +27,10 @@ Namespace Criptografia.Hash
 
             CreateCancellation()
 
-            _factoriaTareas = New TaskFactory(_toKenCancelacionSource.Token, TaskCreationOptions.None, TaskContinuationOptions.None, _agenda)
+            _factoriaTareas = New TaskFactory(_tokenCancelacionSource.Token, TaskCreationOptions.None, TaskContinuationOptions.None, _agenda)
 
             _tareaLocal = _factoriaTareas.StartNew(accionDelegado(),
-                                                   _toKenCancelacionSource.Token,
+                                                   _tokenCancelacionSource.Token,
                                                    TaskCreationOptions.LongRunning,
                                                    _agenda)
 
@@ -80,7 +80,7 @@ Namespace Criptografia.Hash
             Get
                 If _tareaLocal Is Nothing Then Return False
 
-                Return _toKenCancelacionSource.IsCancellationRequested
+                Return _tokenCancelacionSource.IsCancellationRequested
             End Get
         End Property
 
@@ -89,9 +89,9 @@ Namespace Criptografia.Hash
         ''' </summary>
         Private Sub CreateCancellation()
             ' A source left from an earlier run is released with its registration.
-            If _toKenCancelacionSource IsNot Nothing Then _toKenCancelacionSource.Dispose()
-            _toKenCancelacionSource = New Threading.CancellationTokenSource()
-            _toKenCancelacionSource.Token.Register(AddressOf Me.ejecutarAlCancelarElProcesoDelegado, True)
+            If _tokenCancelacionSource IsNot Nothing Then _tokenCancelacionSource.Dispose()
+            _tokenCancelacionSource = New Threading.CancellationTokenSource()
+            _tokenCancelacionSource.Token.Register(AddressOf Me.ejecutarAlCancelarElProcesoDelegado, True)
         End Sub
 
         Private Sub ejecutarAlCancelarElProcesoDelegado()
@@ -104,7 +104,7 @@ Namespace Criptografia.Hash
             If _tareaLocal Is Nothing Then Exit Sub
 
             ' The task sees the cancellation through its token; the caller's thread goes on.
-            _toKenCancelacionSource.Cancel()
+            _tokenCancelacionSource.Cancel()
 
         End Sub
 
@@ -183,9 +183,9 @@ Namespace Criptografia.Hash
                 _agenda = Nothing
             End If
 
-            If _toKenCancelacionSource IsNot Nothing Then
-                _toKenCancelacionSource.Dispose()
-                _toKenCancelacionSource = Nothing
+            If _tokenCancelacionSource IsNot Nothing Then
+                _tokenCancelacionSource.Dispose()
+                _tokenCancelacionSource = Nothing
             End If
 
             If _factoriaTareas IsNot Nothing Then
@@ -235,7 +235,7 @@ Namespace Criptografia.Hash
         Private _tareaLocal As Task = Nothing
         Private _isDisposed As Boolean
         Private _agenda As TaskScheduler
-        Private _toKenCancelacionSource As Threading.CancellationTokenSource
+        Private _tokenCancelacionSource As Threading.CancellationTokenSource
 #End Region
 
 
