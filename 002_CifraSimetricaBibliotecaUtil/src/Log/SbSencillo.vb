@@ -178,9 +178,9 @@ Namespace Log
         ''' Each instance has its own lock objects, and both locked appends take the same one, so
         ''' locked writes to one builder exclude each other.
         ''' </summary>
-        Private _appendLineBloqueadaLook As New Object()
+        Private _appendLineBloqueadaLock As New Object()
 
-        Private _appendBloqueadaLook As New Object()
+        Private _appendBloqueadaLock As New Object()
 
 #End Region
 
@@ -338,8 +338,8 @@ Namespace Log
 
             End If
 
-            _appendBloqueadaLook = New Object()
-            _appendLineBloqueadaLook = New Object()
+            _appendBloqueadaLock = New Object()
+            _appendLineBloqueadaLock = New Object()
 
             _bloqueoProcesosEscritura = objCopy._bloqueoProcesosEscritura
             _caracterSeparador = objCopy._caracterSeparador
@@ -595,7 +595,7 @@ Namespace Log
                 ' afterwards.
                 If _bloqueoProcesosEscritura Then
 
-                    SyncLock _appendBloqueadaLook
+                    SyncLock _appendBloqueadaLock
                         _SB.AppendLine(texto)
                     End SyncLock
 
@@ -741,7 +741,7 @@ Namespace Log
             If _bloqueoProcesosEscritura Then
 
                 'Bloquea, escribe y desbloquea todo el rato (se entra a moler)
-                SyncLock _appendBloqueadaLook
+                SyncLock _appendBloqueadaLock
                     _SB.Append(texto)
                 End SyncLock
 
@@ -835,7 +835,7 @@ Namespace Log
                     streamHelper.Close()
                     If TypeOf streamHelper Is IDisposable Then
 
-                        DirectCast(streamHelper, IDisposable).Dispose()
+                        streamHelper.Dispose()
 
                     End If
 
