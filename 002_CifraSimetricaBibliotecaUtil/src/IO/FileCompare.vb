@@ -61,7 +61,7 @@ Namespace IO
             Dim resultado As Boolean = True
             Try
                 ' Different lengths return False without reading any byte.
-                If CLng(x.Length) <> CLng(y.Length) Then
+                If x.Length <> y.Length Then
                     resultado = False
                     Exit Try
                 End If
@@ -127,15 +127,15 @@ Namespace IO
 
             Dim resultado As Integer = 0
 
-            If CLng(x.Length) < CLng(y.Length) Then
+            If x.Length < y.Length Then
                 resultado = -1
             End If
 
-            If CLng(x.Length) = CLng(y.Length) Then
+            If x.Length = y.Length Then
                 resultado = 0
             End If
 
-            If CLng(x.Length) > CLng(y.Length) Then
+            If x.Length > y.Length Then
                 resultado = 1
             End If
 
@@ -238,15 +238,15 @@ Namespace IO
 
             Dim resultado As Integer = 0
 
-            If CLng(x.Length) < CLng(y.Length) Then
+            If x.Length < y.Length Then
                 resultado = -1
             End If
 
-            If CLng(x.Length) = CLng(y.Length) Then
+            If x.Length = y.Length Then
                 resultado = 0
             End If
 
-            If CLng(x.Length) > CLng(y.Length) Then
+            If x.Length > y.Length Then
                 resultado = 1
             End If
 

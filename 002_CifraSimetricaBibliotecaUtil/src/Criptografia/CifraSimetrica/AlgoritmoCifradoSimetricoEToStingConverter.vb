@@ -10,14 +10,10 @@ Namespace Criptografia.CifraSimetrica
     Implements IValueConverter, IDisposable
 
     Public Function Convert(ByVal value As AlgoritmosCifradoSimetricoE) As String
-      Dim valorDato As AlgoritmosCifradoSimetricoE
-      valorDato = AlgoritmosCifradoSimetricoE.None
-
       Dim salidaString As String
       salidaString = String.Empty
 
-      valorDato = value
-      Select Case valorDato
+      Select Case value
         Case AlgoritmosCifradoSimetricoE.None
           'CONTROL ESPECIAL
           salidaString = "Ninguna"
@@ -36,7 +32,7 @@ Namespace Criptografia.CifraSimetrica
             System.Reflection.MethodBase.GetCurrentMethod().DeclaringType.Name, _
           System.Reflection.MethodBase.GetCurrentMethod().Name, _
           GetType(AlgoritmosCifradoSimetricoE).ToString, _
-          valorDato.ToString)
+          value.ToString)
       End Select
 
       Return salidaString
@@ -119,10 +115,7 @@ Namespace Criptografia.CifraSimetrica
 
     Public Function Convert(value As Object, targetType As Type, parameter As Object, culture As CultureInfo) As Object Implements IValueConverter.Convert
       Try
-        Dim valorEntrada As AlgoritmosCifradoSimetricoE
-        valorEntrada = AlgoritmosCifradoSimetricoE.None
-        valorEntrada = CType(value, AlgoritmosCifradoSimetricoE)
-        Return Me.Convert(valorEntrada)
+        Return Me.Convert(CType(value, AlgoritmosCifradoSimetricoE))
       Catch ex As Exception
         Return System.Windows.DependencyProperty.UnsetValue
       End Try
@@ -130,9 +123,7 @@ Namespace Criptografia.CifraSimetrica
 
     Public Function ConvertBack(value As Object, targetType As Type, parameter As Object, culture As CultureInfo) As Object Implements IValueConverter.ConvertBack
       Try
-        Dim valorEntrada As String
-        valorEntrada = CType(value, String)
-        Return Me.ConvertBack(valorEntrada)
+        Return Me.ConvertBack(CType(value, String))
       Catch ex As Exception
         Return System.Windows.DependencyProperty.UnsetValue
       End Try

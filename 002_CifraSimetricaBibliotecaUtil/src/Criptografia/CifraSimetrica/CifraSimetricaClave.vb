@@ -348,7 +348,6 @@ Namespace Criptografia.CifraSimetrica
             log.WriteLine("La cadena Hexadecimal [{0}] esta mal formada", cadenaHexadecimal)
             log.WriteLine("Contiene algun(os) caracteres que no son caracteres Hexadecimales")
             log.Flush()
-            log.Flush()
             outputMensajeError = log.ToString
             retorno = False
             Return retorno

@@ -51,10 +51,8 @@ Namespace Criptografia.Hash
 
                 _fi = value
 
-                Dim fs As New System.IO.FileStream(value.FullName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-
                 ' carga via el constructor base el fileStream
-                Me.ValorFileStream = fs
+                Me.ValorFileStream = New System.IO.FileStream(value.FullName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
             End Set
         End Property
