@@ -86,19 +86,19 @@ Public Class UCOpenSaveFileDialog
         Set(value As System.Drawing.Font)
 
             ' mantine la posicion que tenia de partida
-            Dim doorPosition As System.Drawing.Point = Me.Location
+            Dim posicionControl As System.Drawing.Point = Me.Location
             ' mantine el tamaño que tenia de partida
-            Dim doorSize As System.Drawing.Size = Me.Size
+            Dim tamañoControl As System.Drawing.Size = Me.Size
 
             ' Location and Size are saved first so they can be put back once the new font has been
             ' applied.
             MyBase.Font = value
 
-            Dim ctr_ As System.Windows.Forms.Control
-            For Each ctr_ In Me.Controls
+            Dim controlMas As System.Windows.Forms.Control
+            For Each controlMas In Me.Controls
                 ' Every child gets the same font. The text box height, and with it the height of
                 ' the whole control, follows the new font.
-                ctr_.Font = Me.Font
+                controlMas.Font = Me.Font
             Next
 
             ' In the designer the width is nudged by one and back to force a relayout; the net
@@ -112,11 +112,11 @@ Public Class UCOpenSaveFileDialog
 
             End If
 
-            Me.Location = doorPosition
+            Me.Location = posicionControl
             ' A zero starting size is not restored. The restored height is replaced anyway by the
             ' next layout pass, which derives the height from the children.
-            If doorSize <> New Drawing.Size(0, 0) Then
-                Me.Size = doorSize
+            If tamañoControl <> New Drawing.Size(0, 0) Then
+                Me.Size = tamañoControl
             End If
         End Set
     End Property
@@ -595,9 +595,9 @@ Public Class UCOpenSaveFileDialog
         Set(ByVal value As Boolean)
             MyBase.Enabled = value
 
-            Dim ctr_ As System.Windows.Forms.Control
-            For Each ctr_ In Me.Controls
-                ctr_.Enabled = Me.Enabled
+            Dim controlMas As System.Windows.Forms.Control
+            For Each controlMas In Me.Controls
+                controlMas.Enabled = Me.Enabled
             Next
         End Set
     End Property
