@@ -1,5 +1,5 @@
 ''' <summary>
-''' Option list of the two jobs, visible only inside this assembly.
+''' What the key/IV editor is asked to produce: a key or an IV.
 ''' </summary>
 Friend Enum ETrabajoRealizar
     GenerarClave

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Option list limited to this assembly, with members running from smallest to largest.
+''' Key sizes in bits, from smallest to largest.
 ''' </summary>
 Friend Enum EtamañoBites
     bites40
