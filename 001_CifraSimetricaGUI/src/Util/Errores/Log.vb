@@ -215,35 +215,35 @@ Public NotInheritable Class Log
         Dim nombreProgramaEjecutableSinExtension As String = System.IO.Path.GetFileNameWithoutExtension(pValorApplicationExecutablePath)
 
         Try
-            Dim _CarpetaBaseDeUsuario As String = String.Empty
-            Dim _CarpetaAplicacion As String = String.Empty
-            Dim _CarpetaBaseDeDatos As String = String.Empty
-            Dim _NombreCompletoFicheroExtension As String = String.Empty
-            Dim _NombreDrirectorioVersion As String = String.Empty
+            Dim carpetaBaseDeUsuario As String = String.Empty
+            Dim carpetaAplicacion As String = String.Empty
+            Dim carpetaBaseDeDatos As String = String.Empty
+            Dim nombreCompletoFicheroExtension As String = String.Empty
+            Dim nombreDirectorioVersion As String = String.Empty
 
             'Directorio base del usuario que ejecuta el proceso
-            _CarpetaBaseDeUsuario = System.Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
+            carpetaBaseDeUsuario = System.Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
 
             'Carpeta de acceso de ésta aplicación
-            _CarpetaAplicacion = System.IO.Path.Combine(_CarpetaBaseDeUsuario, "evsatix")
+            carpetaAplicacion = System.IO.Path.Combine(carpetaBaseDeUsuario, "evsatix")
 
             'Se le añade que sé que habrá un directorio más ("evsatix") para todos los programas, que lo llamaré "Aplicacion"
-            _CarpetaBaseDeDatos = System.IO.Path.Combine(_CarpetaAplicacion, nombreProgramaEjecutableSinExtension)
+            carpetaBaseDeDatos = System.IO.Path.Combine(carpetaAplicacion, nombreProgramaEjecutableSinExtension)
 
             'Añado el valor del directorio de la versión
-            _NombreDrirectorioVersion = System.IO.Path.Combine(_CarpetaBaseDeDatos, pVersionProgramaEjecutable)
+            nombreDirectorioVersion = System.IO.Path.Combine(carpetaBaseDeDatos, pVersionProgramaEjecutable)
 
             'Le pongo la extensión de "log" y ya tengo el nombre completo
-            _NombreCompletoFicheroExtension = System.IO.Path.Combine(_NombreDrirectorioVersion,
+            nombreCompletoFicheroExtension = System.IO.Path.Combine(nombreDirectorioVersion,
                                                                       nombreProgramaEjecutableSinExtension & ".log_evsatix")
             'si no existe el directorio de la aplicación, lo creo
-            If (Not System.IO.Directory.Exists(_NombreDrirectorioVersion)) Then
+            If (Not System.IO.Directory.Exists(nombreDirectorioVersion)) Then
                 ' CreateDirectory also creates any missing parent folders, so one call builds the
                 ' whole chain.
-                System.IO.Directory.CreateDirectory(_NombreDrirectorioVersion)
+                System.IO.Directory.CreateDirectory(nombreDirectorioVersion)
             End If
 
-            Return _NombreCompletoFicheroExtension
+            Return nombreCompletoFicheroExtension
 
         Catch ex As Exception
             'Según la linea 63 de buenas prácticas:
@@ -306,7 +306,7 @@ Public NotInheritable Class Log
 
                 tamañoFichero = datosFichero.Length()
                 'Establezco que el tamaño máximo del fichero es de 204800 bytes ó 200 Kb.
-                tamañoMaximo = Convert.ToInt64(204800)
+                tamañoMaximo = 204800
 
                 'Establezco cuantos días máximo puede estar sin actualizarse, antes de borrarlo.
                 'Si hace mas de 90 días que pasó el último mantenimiento movemos el fichero
@@ -748,16 +748,16 @@ Public NotInheritable Class Log
             ControlParametroApplicationExecutablePath(pValorApplicationExecutablePath)
             ControlParametroVersionProgramaEjecutable(pVersionProgramaEjecutable)
 
-            Dim _ruta As String = String.Empty
-            Dim _nombreCompetoFicheroLog As String =
+            Dim ruta As String = String.Empty
+            Dim nombreCompetoFicheroLog As String =
                     ProcesoMontarNombreFicheroLog(pValorApplicationExecutablePath,
                                                   pVersionProgramaEjecutable)
 
-            If Not String.IsNullOrEmpty(_nombreCompetoFicheroLog) Then
-                _ruta = Path.GetDirectoryName(_nombreCompetoFicheroLog)
+            If Not String.IsNullOrEmpty(nombreCompetoFicheroLog) Then
+                ruta = Path.GetDirectoryName(nombreCompetoFicheroLog)
             End If
 
-            Return _ruta
+            Return ruta
 
             'Según la linea 63 de buenas prácticas:
             '	Arrojar excepciones en lugar de mostrar mensajes de errores.
@@ -777,13 +777,13 @@ Public NotInheritable Class Log
 
         Try
 
-            Dim _ruta As String = String.Empty
+            Dim ruta As String = String.Empty
             ' Uses the name fixed by the constructor, with no validation and no folder creation.
             If Not String.IsNullOrEmpty(Me.GetNombreCompetoFicheroLog) Then
-                _ruta = Path.GetDirectoryName(Me.GetNombreCompetoFicheroLog)
+                ruta = Path.GetDirectoryName(Me.GetNombreCompetoFicheroLog)
             End If
 
-            Return _ruta
+            Return ruta
 
             'Según la linea 63 de buenas prácticas:
             '	Arrojar excepciones en lugar de mostrar mensajes de errores.

@@ -111,18 +111,18 @@ Namespace Util.Errores
 
         Public ReadOnly Property TraceEventTypeToString() As String
             Get
-                Dim t_Cadena As New StringBuilder(13)
+                Dim cadena As New StringBuilder(13)
 
-                t_Cadena.Append(_EventType.ToString)
+                cadena.Append(_EventType.ToString)
 
                 ' Pads the event name with spaces to 11 characters so the columns line up. "Error"
                 ' (5) gets 6 spaces, "Information" (11) gets none, and a longer name would be left
                 ' as is.
-                While t_Cadena.Length < 11
-                    t_Cadena.Append(_ESPACIO)
+                While cadena.Length < 11
+                    cadena.Append(_ESPACIO)
                 End While
 
-                Return t_Cadena.ToString
+                Return cadena.ToString
 
             End Get
         End Property
@@ -475,13 +475,13 @@ Namespace Util.Errores
                 ' The time follows the current culture's long time pattern. A 7-character result
                 ' such as "9:05:07" becomes "09:05:07"; other lengths, for example with AM/PM
                 ' designators, are kept as they are.
-                Dim m_HoraActual As String = DateTime.Now.ToLongTimeString.ToString(CultureInfo.CurrentCulture)
+                Dim horaActual As String = DateTime.Now.ToLongTimeString
                 '----------------------------------------------------------------------------------
-                If m_HoraActual.Length = 7 Then
-                    m_HoraActual = "0" + m_HoraActual
+                If horaActual.Length = 7 Then
+                    horaActual = "0" + horaActual
                 End If
 
-                _Fecha = DateTime.Now.ToShortDateString.ToString(CultureInfo.CurrentCulture) + " " + m_HoraActual
+                _Fecha = DateTime.Now.ToShortDateString + " " + horaActual
                 _Usuario = SystemInformation.UserName
                 _Maquina = SystemInformation.ComputerName
             End If
