@@ -1078,15 +1078,15 @@ Public Class UCOpenSaveFileDialog
 
 
     ''' <summary>
-    ''' unflieInfo starts as Nothing, so the caller gets Nothing unless TryParse assigns it. The
+    ''' unFileInfo starts as Nothing, so the caller gets Nothing unless TryParse assigns it. The
     ''' result of TryParse itself is not checked.
     ''' </summary>
     Public Function ZToFileInfo() As System.IO.FileInfo
 
-        Dim unflieInfo As System.IO.FileInfo = Nothing
-        UtilFileInfoHelper.TryParse(Me.ZText, unflieInfo)
+        Dim unFileInfo As System.IO.FileInfo = Nothing
+        UtilFileInfoHelper.TryParse(Me.ZText, unFileInfo)
 
-        Return unflieInfo
+        Return unFileInfo
     End Function
 
 

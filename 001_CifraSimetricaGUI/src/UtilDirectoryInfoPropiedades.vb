@@ -182,17 +182,17 @@ Friend Class UtilDirectoryInfoPropiedades
     ''' Metodo privado que rellena  una COLA con todos los ficheros obtenidos del examen del Directorio dentro de otro directorio jerarquico
     ''' </summary>
     ''' <param name="objDirectorio">Objeto tipo directorio del que vamos a obtener los objetos ARCHIVOS encontrados </param> 
-    Private Sub FicherosCarga(objDirectorio As DirectoryInfo, ByRef _ListaFileInfo As Queue(Of FileInfo))
+    Private Sub FicherosCarga(objDirectorio As DirectoryInfo, ByRef listaFileInfo As Queue(Of FileInfo))
         Dim objSubDirectorio As DirectoryInfo
         ' The tree is walked a second time here, apart from the folder pass, so changes made
         ' between the two passes can make the folder and file lists disagree.
         For Each objSubDirectorio In objDirectorio.GetDirectories() 'Bucle que recorre todos los Directorios Encontrados
-            FicherosCarga(objSubDirectorio, _ListaFileInfo) 'AQUI SE ESTA LLAMANDO RECURSIVAMENTE AL METODO
+            FicherosCarga(objSubDirectorio, listaFileInfo) 'AQUI SE ESTA LLAMANDO RECURSIVAMENTE AL METODO
             Dim ObjArchivo As FileInfo
             'Para Cada directorio encontrado, llena  la cola con 
             'todos los archivos existentes EN EL NIVEL  DONDE SE ENCUENTRA CADA CARPETAS
             For Each ObjArchivo In objSubDirectorio.GetFiles()
-                _ListaFileInfo.Enqueue(ObjArchivo)
+                listaFileInfo.Enqueue(ObjArchivo)
             Next ObjArchivo
         Next objSubDirectorio
     End Sub
@@ -237,8 +237,8 @@ Friend Class UtilDirectoryInfoPropiedades
         End If
         Dim cadena As String
         Using escritor As New StringWriter(CultureInfo.CurrentCulture)
-            For Each objFicherosNColumna2 As FileInfo In _queueFileInfo
-                escritor.WriteLine(objFicherosNColumna2.FullName)
+            For Each objFicherosNColumna As FileInfo In _queueFileInfo
+                escritor.WriteLine(objFicherosNColumna.FullName)
             Next
             escritor.Flush()
             cadena = escritor.ToString
@@ -258,7 +258,7 @@ Friend Class UtilDirectoryInfoPropiedades
         ' Unlike the count and list members, this has no Nothing check, so it needs a built,
         ' undisposed instance.
         Using escritor As New StringWriter(regionInfo)
-            escritor.WriteLine($"Tipo .....: {"Directorio"} ") 'Tipo
+            escritor.WriteLine("Tipo .....: Directorio ") 'Tipo
             escritor.WriteLine($"Disco ....: {_directorioExaminado.Root} ") 'Disco
             escritor.WriteLine($"Ubicacion : {DirectorioExaminado.FullName} ") 'Ubicacion Path
             Dim longTotal As Long = FicherosLength

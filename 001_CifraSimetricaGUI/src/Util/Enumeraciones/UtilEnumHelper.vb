@@ -310,12 +310,12 @@ Namespace Util.Enumeraciones
             Dim arrayNombresConstantesEnum As String() = [Enum].GetNames(enumType)
 
             'Decido si puedo o no utilizar case-sensitive el [value]
-            Dim t_ignoreCase As StringComparison = StringComparison.CurrentCultureIgnoreCase
+            Dim tipoComparacion As StringComparison = StringComparison.CurrentCultureIgnoreCase
             ' Both choices use the current culture, so case folding follows the user's locale
             ' rather than ordinal rules. For example, under Turkish culture "I" and "i" are not
             ' equal ignoring case, so a match can depend on the machine's regional settings.
             If Not ignoreCase Then
-                t_ignoreCase = StringComparison.CurrentCulture
+                tipoComparacion = StringComparison.CurrentCulture
             End If
 
             '2.a Como 1º paso, en el [value] examino si es uno de los 
@@ -330,7 +330,7 @@ Namespace Util.Enumeraciones
                 ' The comparison has no trimming, so surrounding spaces prevent a match. Numeric
                 ' text such as "3" or comma-joined flag names are not accepted unless a name or
                 ' description is exactly that text.
-                If GetDescriptionAttribute(CType([Enum].Parse(enumType, nombreCte), [Enum])).Equals(value, t_ignoreCase) Then
+                If GetDescriptionAttribute(CType([Enum].Parse(enumType, nombreCte), [Enum])).Equals(value, tipoComparacion) Then
                     Return [Enum].Parse(enumType, nombreCte)
                 End If
             Next
@@ -340,7 +340,7 @@ Namespace Util.Enumeraciones
             '----------------------------------------------------------------------------
 
             For Each nombreCte In arrayNombresConstantesEnum
-                If nombreCte.Equals(value, t_ignoreCase) Then
+                If nombreCte.Equals(value, tipoComparacion) Then
                     ' When several names share one value, the result is that value, and its
                     ' ToString may show a different one of those names.
                     Return [Enum].Parse(enumType, nombreCte)
